@@ -291,4 +291,15 @@ Module Module1
         End Sub
 
     End Class
+    ''' <summary>
+    ''' The lines of the count summaries (Form19, Form26, Form27): students per level and grade.
+    ''' </summary>
+    Public Function Conteos_Texto(ByVal ParamArray n() As Integer) As String
+        Dim grados() As String = {"3° PREESCOLAR", "1° PRIMARIA", "2° PRIMARIA", "3° PRIMARIA", "4° PRIMARIA", "5° PRIMARIA", "6° PRIMARIA", "1° SECUNDARIA", "2° SECUNDARIA", "3° SECUNDARIA"}
+        Dim texto As String = ""
+        For i As Integer = 0 To 9
+            texto = texto & grados(i) & ":  " & n(i) & vbNewLine
+        Next
+        Return texto
+    End Function
 End Module

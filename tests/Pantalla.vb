@@ -1,0 +1,156 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Test harness. Every test runs on one UI thread, since the forms' default instances belong to the
+''' thread that makes them. Each test gets a new data folder whose database is made from
+''' schema.sql. The message boxes and modal forms that the handlers open are answered by a timer:
+''' a message box's text is recorded and it is answered with Respuesta; a modal form runs the
+''' action that Dialogos names for it, or is closed.
+''' </summary>
+Public Module Pantalla
+    Public Const Carpeta As String = "/tmp/sicrer-pruebas/"
+    Public Const CarpetaDatos As String = Carpeta & "datos/"
+    Public Mensajes As New List(Of String)
+    Public Respuesta As DialogResult = DialogResult.Yes
+    Public Dialogos As New Dictionary(Of String, Action(Of Form))
+    Public Abiertos As New List(Of String)
+
+    Private hilo As Thread
+    Private marshal As Form
+    Private WithEvents reloj As System.Windows.Forms.Timer
+    Private vistos As New HashSet(Of Form)
+
+    ''' <summary>
+    ''' Runs a test on the UI thread, on a new data folder, and closes every form it left open.
+    ''' </summary>
+    Public Sub Ejecuta(ByVal prueba As Action)
+        SyncLock GetType(Pantalla)
+            If hilo Is Nothing Then
+                Dim listo As New ManualResetEvent(False)
+                hilo = New Thread(Sub()
+                                      marshal = New Form
+                                      Dim h As IntPtr = marshal.Handle
+                                      reloj = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                                      listo.Set()
+                                      Application.Run()
+                                  End Sub)
+                hilo.SetApartmentState(ApartmentState.STA)
+                hilo.IsBackground = True
+                hilo.Start()
+                listo.WaitOne()
+            End If
+            Dim fallo As Exception = Nothing
+            marshal.Invoke(New MethodInvoker(Sub()
+                                                 Try
+                                                     Prepara()
+                                                     prueba()
+                                                 Catch ex As Exception
+                                                     fallo = ex
+                                                 Finally
+                                                     Limpia()
+                                                 End Try
+                                             End Sub))
+            If fallo IsNot Nothing Then Throw New Exception(fallo.Message & vbNewLine & String.Join(vbNewLine, Mensajes), fallo)
+        End SyncLock
+    End Sub
+
+    Private Sub Prepara()
+        Mensajes.Clear()
+        Abiertos.Clear()
+        Dialogos.Clear()
+        Respuesta = DialogResult.Yes
+        If Directory.Exists(Carpeta) Then Directory.Delete(Carpeta, True)
+        Directory.CreateDirectory(CarpetaDatos & "REPORTES")
+        Using cn As New SqliteConnection("Data Source=" & CarpetaDatos & "bd24.25.1.mdb")
+            cn.Open()
+            Using cmd As New SqliteCommand(File.ReadAllText(Esquema()), cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Array.Clear(datos, 0, datos.Length)
+        SELGRUPO = ""
+        entrada = 0
+    End Sub
+
+    Private Function Esquema() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(d, "002_DALVOMEX/src/schema.sql"))
+            d = Path.GetDirectoryName(d.TrimEnd("/"c))
+        Loop
+        Return Path.Combine(d, "002_DALVOMEX/src/schema.sql")
+    End Function
+
+    Private Sub Limpia()
+        escapar = False
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f IsNot marshal Then f.Dispose()
+        Next
+        vistos.Clear()
+        If db IsNot Nothing Then db.Close()
+        db = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program as its start form does: opens the database and shows the school screen.
+    ''' </summary>
+    Public Function Arranca() As Form
+        Dim f As New Instala.Form1
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Runs the SQL on the test's database and returns the first column of the first row.
+    ''' </summary>
+    Public Function Consulta(ByVal sql As String) As Object
+        Using cn As New SqliteConnection("Data Source=" & CarpetaDatos & "bd24.25.1.mdb")
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A click of the mouse on a control, as the user makes it: MouseDown, MouseUp and Click.
+    ''' </summary>
+    Public Sub Clic(ByVal c As Control)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+        Protegido(c, "OnMouseDown", e)
+        Protegido(c, "OnMouseUp", e)
+        Protegido(c, "OnClick", EventArgs.Empty)
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Protegido(ByVal c As Control, ByVal metodo As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {e.GetType()}, Nothing).Invoke(c, New Object() {e})
+    End Sub
+
+    Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f Is marshal OrElse Not f.Modal OrElse vistos.Contains(f) OrElse Not f.Visible Then Continue For
+            vistos.Add(f)
+            If f.GetType().Name = "MessageBoxForm" Then
+                Mensajes.Add(Texto(f))
+                Dim botones = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(MessageBoxButtons))
+                Dim clase As MessageBoxButtons = botones.First().GetValue(f)
+                f.DialogResult = If(clase = MessageBoxButtons.YesNo OrElse clase = MessageBoxButtons.YesNoCancel, Respuesta, DialogResult.OK)
+            Else
+                Abiertos.Add(f.Name)
+                If Dialogos.ContainsKey(f.Name) Then Dialogos(f.Name)(f)
+                If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Function Texto(ByVal f As Form) As String
+        For Each c As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+            If c.FieldType Is GetType(String) AndAlso c.Name.ToLower().Contains("text") Then Return CStr(c.GetValue(f))
+        Next
+        Return f.Text
+    End Function
+End Module
