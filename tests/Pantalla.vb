@@ -1,16 +1,15 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Threading
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' Test harness. Every test runs on one UI thread, since the forms' default instances belong to the
-''' thread that makes them. Each test gets a new data folder whose database is made from
+''' Test harness. The forms' default instances belong to the thread that makes them, so a test
+''' runs on one thread and the tests run one at a time. Each test gets a new data folder whose database is made from
 ''' schema.sql. The message boxes and modal forms that the handlers open are answered by a timer:
 ''' a message box's text is recorded and it is answered with Respuesta; a modal form runs the
 ''' action that Dialogos names for it, or is closed.
 ''' </summary>
-Public Module Pantalla
+Module Pantalla
     Public Const Carpeta As String = "/tmp/sicrer-pruebas/"
     Public Const CarpetaDatos As String = Carpeta & "datos/"
     Public Mensajes As New List(Of String)
@@ -18,43 +17,32 @@ Public Module Pantalla
     Public Dialogos As New Dictionary(Of String, Action(Of Form))
     Public Abiertos As New List(Of String)
 
-    Private hilo As Thread
-    Private marshal As Form
+    ''' <summary>
+    ''' The program's default form instances, as its own code reaches them (Form2, Form4...).
+    ''' </summary>
+    Public ReadOnly Property F As DALVOMEX.My.MyProject.MyForms
+        Get
+            Return DALVOMEX.My.MyProject.Forms
+        End Get
+    End Property
+
     Private WithEvents reloj As System.Windows.Forms.Timer
     Private vistos As New HashSet(Of Form)
 
     ''' <summary>
-    ''' Runs a test on the UI thread, on a new data folder, and closes every form it left open.
+    ''' Runs a test on a new data folder and closes every form it left open.
     ''' </summary>
     Public Sub Ejecuta(ByVal prueba As Action)
-        SyncLock GetType(Pantalla)
-            If hilo Is Nothing Then
-                Dim listo As New ManualResetEvent(False)
-                hilo = New Thread(Sub()
-                                      marshal = New Form
-                                      Dim h As IntPtr = marshal.Handle
-                                      reloj = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
-                                      listo.Set()
-                                      Application.Run()
-                                  End Sub)
-                hilo.SetApartmentState(ApartmentState.STA)
-                hilo.IsBackground = True
-                hilo.Start()
-                listo.WaitOne()
-            End If
-            Dim fallo As Exception = Nothing
-            marshal.Invoke(New MethodInvoker(Sub()
-                                                 Try
-                                                     Prepara()
-                                                     prueba()
-                                                 Catch ex As Exception
-                                                     fallo = ex
-                                                 Finally
-                                                     Limpia()
-                                                 End Try
-                                             End Sub))
-            If fallo IsNot Nothing Then Throw New Exception(fallo.Message & vbNewLine & String.Join(vbNewLine, Mensajes), fallo)
-        End SyncLock
+        reloj = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        Try
+            Prepara()
+            prueba()
+        Catch ex As Exception
+            Throw New Exception(ex.Message & vbNewLine & String.Join(vbNewLine, Mensajes), ex)
+        Finally
+            Limpia()
+            reloj.Dispose()
+        End Try
     End Sub
 
     Private Sub Prepara()
@@ -86,7 +74,7 @@ Public Module Pantalla
     Private Sub Limpia()
         escapar = False
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f IsNot marshal Then f.Dispose()
+            f.Dispose()
         Next
         vistos.Clear()
         If db IsNot Nothing Then db.Close()
@@ -132,7 +120,7 @@ Public Module Pantalla
 
     Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f Is marshal OrElse Not f.Modal OrElse vistos.Contains(f) OrElse Not f.Visible Then Continue For
+            If Not f.Modal OrElse vistos.Contains(f) OrElse Not f.Visible Then Continue For
             vistos.Add(f)
             If f.GetType().Name = "MessageBoxForm" Then
                 Mensajes.Add(Texto(f))
