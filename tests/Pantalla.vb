@@ -10,8 +10,12 @@ Imports Mono.Data.Sqlite
 ''' action that Dialogos names for it, or is closed.
 ''' </summary>
 Module Pantalla
-    Public Const Carpeta As String = "/tmp/sicrer-pruebas/"
-    Public Const CarpetaDatos As String = Carpeta & "datos/"
+    ''' <summary>
+    ''' The data folder that the settings name (App.config), and the folder that holds it and the
+    ''' other folders the settings name (printer, drives); it is emptied before each test.
+    ''' </summary>
+    Public ReadOnly CarpetaDatos As String = Configuration.ConfigurationManager.AppSettings("CarpetaDatos")
+    Public ReadOnly Carpeta As String = Path.GetDirectoryName(CarpetaDatos.TrimEnd("/"c)) & "/"
     Public Mensajes As New List(Of String)
     Public Respuesta As DialogResult = DialogResult.Yes
     Public Dialogos As New Dictionary(Of String, Action(Of Form))
