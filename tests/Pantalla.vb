@@ -96,6 +96,21 @@ Module Pantalla
     End Function
 
     ''' <summary>
+    ''' Starts the program and goes, as the user does, through the school screen (key and shift) and
+    ''' the level and grade screen to the grade menu.
+    ''' </summary>
+    Public Sub AlMenu(ByVal cct As String, ByVal turno As String, ByVal nivel As String, ByVal grado As String)
+        Arranca()
+        F.Form2.TextBox1.Text = cct
+        F.Form2.ComboBox1.Text = turno
+        Clic(F.Form2.PictureBox12)
+        If F.Form3.ComboBox1.Enabled Then F.Form3.ComboBox1.Text = nivel
+        F.Form3.ComboBox2.Text = grado
+        F.Form3.Button1.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
     ''' Runs the SQL on the test's database and returns the first column of the first row.
     ''' </summary>
     Public Function Consulta(ByVal sql As String) As Object
