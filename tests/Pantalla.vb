@@ -38,13 +38,19 @@ Module Pantalla
     ''' </summary>
     Public Sub Ejecuta(ByVal prueba As Action)
         reloj = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        Dim fallo As Exception = Nothing
+        Dim atrapa As Threading.ThreadExceptionEventHandler = Sub(s, e) If fallo Is Nothing Then fallo = e.Exception
+        ' An exception that a handler leaves unhandled would stop the test host: the test fails with it.
+        AddHandler Application.ThreadException, atrapa
         Try
             Prepara()
             prueba()
+            If fallo IsNot Nothing Then Throw New InvalidOperationException(fallo.Message, fallo)
         Catch ex As Exception
             Throw New Exception(ex.Message & vbNewLine & String.Join(vbNewLine, Mensajes), ex)
         Finally
             Limpia()
+            RemoveHandler Application.ThreadException, atrapa
             reloj.Dispose()
         End Try
     End Sub
@@ -76,9 +82,12 @@ Module Pantalla
     End Function
 
     Private Sub Limpia()
-        escapar = False
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
+        ' Closing a screen may show another (Form17 shows Form4), and a main screen closed while
+        ' escapar is set ends the program.
+        For i As Integer = 1 To 20
+            If Application.OpenForms.Count = 0 Then Exit For
+            escapar = False
+            Application.OpenForms(0).Dispose()
         Next
         vistos.Clear()
         If db IsNot Nothing Then db.Close()

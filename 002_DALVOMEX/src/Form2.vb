@@ -799,11 +799,11 @@ Public Class Form2
         ' then nalet. hor has no zero padding, so 5 min 7 s gives "57" and 50 min 7 s gives "507".
         ' nalet is Now.Second * Now.Minute * Rnd() + 2, rounded into an Integer, so at 12:30:45 it
         ' falls between 2 and 1352.
-        FileCopy("C:\SiCRER.24_25.SEPT\bd24.25.1.mdb", "C:\SiCRER.24_25.SEPT\bd24.25.1." & fec & "." & hor + "." + nalet & ".mdb")
+        FileCopy(ruta & "bd24.25.1.mdb", ruta & "bd24.25.1." & fec & "." & hor + "." + nalet & ".mdb")
 
         ' The message builds the path with the same expression as the copy, so it names the file
         ' just written.
-        MsgBox("¡ LA BASE DE DATOS SE HA RESPALDADO EN LA SIGUIENTE UBICACIÓN: C:\SiCRER.24_25.SEPT\bd24.25.1." & fec & "." & hor + "." + nalet & ".mdb !", MsgBoxStyle.Information, "INFORMACIÓN PARA EL USUARIO")
+        MsgBox("¡ LA BASE DE DATOS SE HA RESPALDADO EN LA SIGUIENTE UBICACIÓN: " & ruta & "bd24.25.1." & fec & "." & hor + "." + nalet & ".mdb !", MsgBoxStyle.Information, "INFORMACIÓN PARA EL USUARIO")
     End Sub
 
     ''' <summary>
