@@ -104,7 +104,7 @@ Partial Class Form4
         '
         Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button2.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button2.Location = New System.Drawing.Point(290, 90)
+        Me.Button2.Location = New System.Drawing.Point(40, 140)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(230, 36)
         Me.Button2.TabIndex = 1
@@ -114,7 +114,7 @@ Partial Class Form4
         '
         Me.Button3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button3.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button3.Location = New System.Drawing.Point(40, 140)
+        Me.Button3.Location = New System.Drawing.Point(290, 140)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(230, 36)
         Me.Button3.TabIndex = 2
@@ -124,7 +124,7 @@ Partial Class Form4
         '
         Me.Button4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button4.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button4.Location = New System.Drawing.Point(290, 140)
+        Me.Button4.Location = New System.Drawing.Point(40, 190)
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(230, 36)
         Me.Button4.TabIndex = 3
@@ -134,7 +134,7 @@ Partial Class Form4
         '
         Me.Button5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button5.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button5.Location = New System.Drawing.Point(40, 190)
+        Me.Button5.Location = New System.Drawing.Point(290, 190)
         Me.Button5.Name = "Button5"
         Me.Button5.Size = New System.Drawing.Size(230, 36)
         Me.Button5.TabIndex = 4
@@ -144,7 +144,7 @@ Partial Class Form4
         '
         Me.Button6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button6.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button6.Location = New System.Drawing.Point(290, 190)
+        Me.Button6.Location = New System.Drawing.Point(40, 240)
         Me.Button6.Name = "Button6"
         Me.Button6.Size = New System.Drawing.Size(230, 36)
         Me.Button6.TabIndex = 5
@@ -154,7 +154,7 @@ Partial Class Form4
         '
         Me.Button7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button7.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button7.Location = New System.Drawing.Point(40, 240)
+        Me.Button7.Location = New System.Drawing.Point(290, 240)
         Me.Button7.Name = "Button7"
         Me.Button7.Size = New System.Drawing.Size(230, 36)
         Me.Button7.TabIndex = 6
@@ -164,7 +164,7 @@ Partial Class Form4
         '
         Me.Button8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button8.Font = New System.Drawing.Font("Montserrat", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.Button8.Location = New System.Drawing.Point(290, 240)
+        Me.Button8.Location = New System.Drawing.Point(290, 90)
         Me.Button8.Name = "Button8"
         Me.Button8.Size = New System.Drawing.Size(230, 36)
         Me.Button8.TabIndex = 7
@@ -174,15 +174,15 @@ Partial Class Form4
         '
         Me.PictureBox18.BackColor = System.Drawing.Color.Gainsboro
         Me.PictureBox18.BackgroundImage = My.Resources.Resources.BTN_NULL_1
-        Me.PictureBox18.Location = New System.Drawing.Point(290, 90)
+        Me.PictureBox18.Location = New System.Drawing.Point(40, 140)
         Me.PictureBox18.Name = "PictureBox18"
-        Me.PictureBox18.Size = New System.Drawing.Size(230, 36)
+        Me.PictureBox18.Size = New System.Drawing.Size(480, 36)
         '
         'PictureBox22
         '
         Me.PictureBox22.BackColor = System.Drawing.Color.Gainsboro
         Me.PictureBox22.BackgroundImage = My.Resources.Resources.BTN_NULL_1
-        Me.PictureBox22.Location = New System.Drawing.Point(290, 140)
+        Me.PictureBox22.Location = New System.Drawing.Point(40, 190)
         Me.PictureBox22.Name = "PictureBox22"
         Me.PictureBox22.Size = New System.Drawing.Size(230, 36)
         '
@@ -190,7 +190,7 @@ Partial Class Form4
         '
         Me.PictureBox26.BackColor = System.Drawing.Color.Gainsboro
         Me.PictureBox26.BackgroundImage = My.Resources.Resources.BTN_NULL_1
-        Me.PictureBox26.Location = New System.Drawing.Point(40, 190)
+        Me.PictureBox26.Location = New System.Drawing.Point(290, 190)
         Me.PictureBox26.Name = "PictureBox26"
         Me.PictureBox26.Size = New System.Drawing.Size(230, 36)
         '
