@@ -106,12 +106,14 @@ Partial Public Class Form14
             rs.Open("Select distinct(grupo) From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "'and NIVEL = '" & Replace(datos(7), "'", "''") & "' And grado = '" & Replace(datos(5), "'", "''") & "' order by grupo asc", db, 3, 3)
             Dim reg As Integer
             reg = rs.RecordCount
-            ' With no students, the form closes before any item is generated.
+            ' With no students, the form closes before any item is generated, and the menu that
+            ' hid itself to open it shows again.
             If reg = 0 Then
                 MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
                 rs.Close()
                 rs = Nothing
                 Me.Close()
+                Form4.Show()
                 Exit Sub
             End If
             rs.MoveFirst()
