@@ -200,7 +200,7 @@ Public Class Form22
                     cg = Nothing
                     ' File.Copy is called without overwrite, so it throws if the target file
                     ' already exists in that folder.
-                    System.IO.File.Copy("C:\SiCRER.24_25.GARRARIO\" & "bd24.25.1.mdb", dir_previo & "bd24.25.1.mdb")
+                    System.IO.File.Copy(ruta & "bd24.25.1.mdb", dir_previo & "bd24.25.1.mdb")
                     Label1.Visible = False
                     ' The timer is enabled before the modal MsgBox. Its 50 ms ticks keep running
                     ' while the message box waits, which refreshes Form4 behind it.

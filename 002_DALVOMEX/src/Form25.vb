@@ -172,7 +172,7 @@ Public Class Form25
         cg.Close()
         cg = Nothing
 
-        System.IO.File.Copy("C:\SiCRER.24_25.SEPT\bd24.25.1.mdb", dir_previo & "bd24.25.1.mdb")
+        System.IO.File.Copy(ruta & "bd24.25.1.mdb", dir_previo & "bd24.25.1.mdb")
 
         Me.Label9.Visible = False
         ' Close does not end this handler, so the message, Form26 and the repeat still run.

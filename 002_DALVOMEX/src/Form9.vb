@@ -90,10 +90,9 @@ Public Class Form9
         ' x is reused here as the loop index, so its earlier count is no longer available after
         ' this point.
         For x = LBound(carpetasimportacion) To UBound(carpetasimportacion)
-            ' Each pass overwrites BDT.mdb with the next folder's database, and dbz reads it
-            ' through ruta, so ruta must point to this same directory for the copy to be the one
-            ' read.
-            IO.File.Copy(carpetasimportacion(x) & "\bd24.25.1.mdb", "C:\SiCRER.24_25.SEPT\BDT.mdb", True)
+            ' Each pass overwrites ruta's BDT.mdb with the next folder's database, which dbz then
+            ' reads.
+            IO.File.Copy(carpetasimportacion(x) & "\bd24.25.1.mdb", ruta & "BDT.mdb", True)
             dbt = Nothing
             dbt = New ADODB.Connection
             dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + ruta + _
@@ -211,7 +210,7 @@ Public Class Form9
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' File.Delete does not throw when the file is absent, so closing works whether or not an
         ' import ran.
-        IO.File.Delete("C:\SiCRER.24_25.SEPT\BDT.mdb")
+        IO.File.Delete(ruta & "BDT.mdb")
         Close()
     End Sub
     ''' <summary>
