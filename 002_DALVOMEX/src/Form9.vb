@@ -231,8 +231,8 @@ Public Class Form9
                 .PictureBox26.Visible = True
                 .PictureBox22.Visible = True
                 rh = Nothing
-                Form4.PictureBox1.Visible = False
-                Form4.Label4.Visible = False
+                Form4.PictureBox29.Visible = False
+                Form4.Label6.Visible = False
                 Timer1.Enabled = False
             Else
                 .PictureBox18.Visible = False
@@ -252,8 +252,8 @@ Public Class Form9
                 ' tiempo goes back to 0 so a later run of the timer counts two ticks again.
                 If tiempo = 2 Then
                     tiempo = 0
-                    Form4.PictureBox1.Visible = False
-                    Form4.Label4.Visible = False
+                    Form4.PictureBox29.Visible = False
+                    Form4.Label6.Visible = False
                     Timer1.Enabled = False
                 End If
             End If
