@@ -239,8 +239,8 @@ Public Class Form22
     End Sub
     ''' <summary>
     ''' Picks the next folder number on the drive. Every folder whose path contains "SiCRER_PC"
-    ''' counts. Only the last character of each path is read as its number. Example: SiCRER_PC1 and
-    ''' SiCRER_PC3 give "4".
+    ''' counts. The digits after "SiCRER_PC" are read as its number. Example: SiCRER_PC1 and
+    ''' SiCRER_PC10 give "11".
     ''' </summary>
     Function verificar_numeral(ByVal dispositivo As String) As String
         Dim resp As String
@@ -251,9 +251,9 @@ Public Class Form22
         For Each r In System.IO.Directory.EnumerateDirectories(dispositivo)
             If InStr(r.ToString, "SiCRER_PC") >= 1 Then
                 ReDim Preserve nums(co)
-                ' Mid with start Len(r) and length 1 takes just the final character. It is
+                ' Mid from just after "SiCRER_PC" takes the folder's number. It is
                 ' converted implicitly to Integer when stored in nums.
-                nums(co) = Mid(r.ToString, Len(r.ToString), 1)
+                nums(co) = Mid(r.ToString, InStrRev(r.ToString, "SiCRER_PC") + 9)
                 co = co + 1
             End If
         Next

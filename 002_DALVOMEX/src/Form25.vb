@@ -217,8 +217,8 @@ Public Class Form25
 
     ''' <summary>
     ''' Returns the next free folder number on the drive as text. Folders are full paths from
-    ''' EnumerateDirectories, and the final character is taken as the number. Example: with
-    ''' "E:\SiCRER_PC1" and "E:\SiCRER_PC3" present, it returns "4".
+    ''' EnumerateDirectories, and the digits after "SiCRER_PC" are taken as the number. Example: with
+    ''' "E:\SiCRER_PC1" and "E:\SiCRER_PC10" present, it returns "11".
     ''' </summary>
     Function verificar_numeral(ByVal dispositivo As String) As String
         Dim pvx As Integer
@@ -235,7 +235,7 @@ Public Class Form25
             ' counts.
             If InStr(e.ToString, "SiCRER_PC") >= 1 Then
                 ReDim Preserve numerales(pvx)
-                numerales(pvx) = Mid(e.ToString, Len(e.ToString), 1)
+                numerales(pvx) = Mid(e.ToString, InStrRev(e.ToString, "SiCRER_PC") + 9)
                 pvx = pvx + 1
             End If
         Next
