@@ -148,8 +148,13 @@ Module Pantalla
                 f.DialogResult = If(clase = MessageBoxButtons.YesNo OrElse clase = MessageBoxButtons.YesNoCancel, Respuesta, DialogResult.OK)
             Else
                 Abiertos.Add(f.Name)
-                If Dialogos.ContainsKey(f.Name) Then Dialogos(f.Name)(f)
-                If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                ' Posted, not run inside this Tick: Mono does not tick a timer again while its Tick
+                ' runs, and the action may open message boxes and forms that must be answered too.
+                Dim d As Form = f
+                d.BeginInvoke(New MethodInvoker(Sub()
+                                                    If Dialogos.ContainsKey(d.Name) Then Dialogos(d.Name)(d)
+                                                    If Not d.IsDisposed AndAlso d.Visible Then d.Close()
+                                                End Sub))
             End If
         Next
     End Sub
