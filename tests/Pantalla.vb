@@ -147,6 +147,8 @@ Module Pantalla
     End Sub
 
     Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
+        ' A modal form closed and shown again is answered again.
+        vistos.RemoveWhere(Function(v) v.IsDisposed OrElse Not v.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse vistos.Contains(f) OrElse Not f.Visible Then Continue For
             vistos.Add(f)

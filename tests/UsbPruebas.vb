@@ -43,7 +43,6 @@ Public Class UsbPruebas
                                              Clic(F.Form22.Button2)
                                              ' Nine exports later the next folder follows SiCRER_PC10.
                                              Exportadas(Unidades(0), 2, 10)
-                                             F.Form26 = Nothing ' a new Form26, answered again
                                              Clic(F.Form22.Button2)
                                          End Sub
                     Clic(F.Form4.Button6)
