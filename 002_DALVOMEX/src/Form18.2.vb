@@ -17,16 +17,13 @@ Partial Public Class Form18
         Dim objlibrolibro As Microsoft.Office.Interop.Excel._Workbook
         Dim objhoja As Microsoft.Office.Interop.Excel._Worksheet
 
-        ' The class registered under this CLSID is created through COM and stored as an Excel
-        ' application interface. Whatever is registered there must expose that interface, or the
-        ' assignment fails.
-        Dim objappExcelGuid As Guid = New Guid("00024500-0000-0000-C000-000000000046")
-        Dim objappExcelCode As Type = Type.GetTypeFromCLSID(objappExcelGuid)
-
-        ' CreateInstance returns Object, and storing it in the typed variable relies on implicit
+        ' The class registered under the ProgId Excel.Application is created and stored as an
+        ' Excel application interface. Whatever is registered there must expose that interface, or
+        ' the assignment fails.
+        ' CreateObject returns Object, and storing it in the typed variable relies on implicit
         ' narrowing, which compiles only with Option Strict Off. The instance is created hidden
         ' and is never shown here.
-        objappExcel = Activator.CreateInstance(objappExcelCode)
+        objappExcel = CreateObject("Excel.Application")
 
         objlibrolibro = objappExcel.Workbooks.Add
 
