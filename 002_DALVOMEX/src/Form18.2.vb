@@ -1334,10 +1334,11 @@ Partial Public Class Form18
         End Select
 
         ' The file name is resultados + datos(0) + "." + regresa_turno + "_" + Grado + "°_" + nvle
-        ' + ".xls". It goes straight into the fixed folder, which must already exist. For example,
-        ' datos(0) "ABC", shift "M", Grado "3" and nvle "pri" give resultadosABC.M_3°_pri.xls. The
-        ' same inputs always build the same name, so a repeat export targets the earlier file.
-        objlibrolibro.SaveAs("C:\SiCRER.24_25.GARRARIO\resultados" & datos(0) & "." & regresa_turno & "_" & Grado & "°_" & nvle & ".xls")
+        ' + ".xls". It goes straight into the data folder ruta, which must already exist. For
+        ' example, datos(0) "ABC", shift VESPERTINO (2), Grado "3" and nvle "pri" give
+        ' resultadosABC.2_3°_pri.xls. The same inputs always build the same name, so a repeat
+        ' export targets the earlier file.
+        objlibrolibro.SaveAs(ruta & "resultados" & datos(0) & "." & regresa_turno & "_" & Grado & "°_" & nvle & ".xls")
 
         objlibrolibro.Save()
         objlibrolibro.Close()

@@ -180,7 +180,7 @@ Partial Public Class Form18
         Label14.Visible = False
         ' The listed names come from the check boxes and were built before the exports ran, not
         ' from anything the exports returned.
-        MsgBox("LA(S) HOJA(S) DE EXCEL CON LOS DATOS QUEDARÁ(N) GUARDADA(S) EN LA UBICACIÓN SIGUIENTE: [C:\SiCRER.24_25.SEPT\]" + vbCrLf + "CON EL(LOS) NOMBRE(S): " + nombre_archivos, MsgBoxStyle.Information, "INFORMACIÓN PARA EL USUARIO")
+        MsgBox("LA(S) HOJA(S) DE EXCEL CON LOS DATOS QUEDARÁ(N) GUARDADA(S) EN LA UBICACIÓN SIGUIENTE: [" + ruta + "]" + vbCrLf + "CON EL(LOS) NOMBRE(S): " + nombre_archivos, MsgBoxStyle.Information, "INFORMACIÓN PARA EL USUARIO")
         bee = True
         ' ShowDialog is modal, so this handler finishes only after Form19 closes. bee is set just
         ' before Form19 opens.
