@@ -1035,11 +1035,10 @@ Partial Public Class Form18
 
         End If
 
-        ' Column widths are chosen from datos(7) and datos(5), not from Form4.Label1 and Grado.
-        ' Those must describe the same level and grade, or the fitted range will not match the
-        ' columns written. Each branch stops at the last written column: AA for PREESCOLAR; Z, AP
-        ' or AO for PRIMARIA; AK or AJ for SECUNDARIA. A new heading column needs a matching entry
-        ' here.
+        ' Column widths are chosen from datos(7), the level in Form4.Label1, and the exported Grado,
+        ' so the fitted range matches the columns written. Each branch stops at the last written
+        ' column: AA for PREESCOLAR; Z, AP or AO for PRIMARIA; AK or AJ for SECUNDARIA. A new
+        ' heading column needs a matching entry here.
         Select Case datos(7)
 
             Case "PREESCOLAR"
@@ -1079,7 +1078,7 @@ Partial Public Class Form18
             Case "PRIMARIA"
 
                 ' A grade outside these cases keeps the default column widths.
-                Select Case datos(5)
+                Select Case Grado
 
                     Case "1", "2"
 
@@ -1206,7 +1205,7 @@ Partial Public Class Form18
             Case "SECUNDARIA"
 
                 ' Grade 3 has one column fewer than grades 1 and 2, so its list stops at AJ.
-                Select Case datos(5)
+                Select Case Grado
 
                     Case "1", "2"
 
