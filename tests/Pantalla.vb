@@ -138,6 +138,8 @@ Module Pantalla
     End Sub
 
     Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
+        ' A modal form closed and shown again (a default instance) is answered again.
+        vistos.RemoveWhere(Function(v) v.IsDisposed OrElse Not v.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse vistos.Contains(f) OrElse Not f.Visible Then Continue For
             vistos.Add(f)
@@ -148,7 +150,13 @@ Module Pantalla
                 f.DialogResult = If(clase = MessageBoxButtons.YesNo OrElse clase = MessageBoxButtons.YesNoCancel, Respuesta, DialogResult.OK)
             Else
                 Abiertos.Add(f.Name)
-                If Dialogos.ContainsKey(f.Name) Then Dialogos(f.Name)(f)
+                If Dialogos.ContainsKey(f.Name) Then
+                    ' A timer does not tick while its own Tick runs: another one answers the forms the action opens.
+                    Using otro As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                        AddHandler otro.Tick, AddressOf reloj_Tick
+                        Dialogos(f.Name)(f)
+                    End Using
+                End If
                 If Not f.IsDisposed AndAlso f.Visible Then f.Close()
             End If
         Next
