@@ -17,16 +17,13 @@ Partial Public Class Form18
         Dim objlibrolibro As Microsoft.Office.Interop.Excel._Workbook
         Dim objhoja As Microsoft.Office.Interop.Excel._Worksheet
 
-        ' The class registered under this CLSID is created through COM and stored as an Excel
-        ' application interface. Whatever is registered there must expose that interface, or the
-        ' assignment fails.
-        Dim objappExcelGuid As Guid = New Guid("00024500-0000-0000-C000-000000000046")
-        Dim objappExcelCode As Type = Type.GetTypeFromCLSID(objappExcelGuid)
-
-        ' CreateInstance returns Object, and storing it in the typed variable relies on implicit
+        ' The class registered under the ProgId Excel.Application is created and stored as an
+        ' Excel application interface. Whatever is registered there must expose that interface, or
+        ' the assignment fails.
+        ' CreateObject returns Object, and storing it in the typed variable relies on implicit
         ' narrowing, which compiles only with Option Strict Off. The instance is created hidden
         ' and is never shown here.
-        objappExcel = Activator.CreateInstance(objappExcelCode)
+        objappExcel = CreateObject("Excel.Application")
 
         objlibrolibro = objappExcel.Workbooks.Add
 
@@ -1038,11 +1035,10 @@ Partial Public Class Form18
 
         End If
 
-        ' Column widths are chosen from datos(7) and datos(5), not from Form4.Label1 and Grado.
-        ' Those must describe the same level and grade, or the fitted range will not match the
-        ' columns written. Each branch stops at the last written column: AA for PREESCOLAR; Z, AP
-        ' or AO for PRIMARIA; AK or AJ for SECUNDARIA. A new heading column needs a matching entry
-        ' here.
+        ' Column widths are chosen from datos(7), the level in Form4.Label1, and the exported Grado,
+        ' so the fitted range matches the columns written. Each branch stops at the last written
+        ' column: AA for PREESCOLAR; Z, AP or AO for PRIMARIA; AK or AJ for SECUNDARIA. A new
+        ' heading column needs a matching entry here.
         Select Case datos(7)
 
             Case "PREESCOLAR"
@@ -1082,7 +1078,7 @@ Partial Public Class Form18
             Case "PRIMARIA"
 
                 ' A grade outside these cases keeps the default column widths.
-                Select Case datos(5)
+                Select Case Grado
 
                     Case "1", "2"
 
@@ -1209,7 +1205,7 @@ Partial Public Class Form18
             Case "SECUNDARIA"
 
                 ' Grade 3 has one column fewer than grades 1 and 2, so its list stops at AJ.
-                Select Case datos(5)
+                Select Case Grado
 
                     Case "1", "2"
 
@@ -1337,10 +1333,11 @@ Partial Public Class Form18
         End Select
 
         ' The file name is resultados + datos(0) + "." + regresa_turno + "_" + Grado + "°_" + nvle
-        ' + ".xls". It goes straight into the fixed folder, which must already exist. For example,
-        ' datos(0) "ABC", shift "M", Grado "3" and nvle "pri" give resultadosABC.M_3°_pri.xls. The
-        ' same inputs always build the same name, so a repeat export targets the earlier file.
-        objlibrolibro.SaveAs("C:\SiCRER.24_25.GARRARIO\resultados" & datos(0) & "." & regresa_turno & "_" & Grado & "°_" & nvle & ".xls")
+        ' + ".xls". It goes straight into the data folder ruta, which must already exist. For
+        ' example, datos(0) "ABC", shift VESPERTINO (2), Grado "3" and nvle "pri" give
+        ' resultadosABC.2_3°_pri.xls. The same inputs always build the same name, so a repeat
+        ' export targets the earlier file.
+        objlibrolibro.SaveAs(ruta & "resultados" & datos(0) & "." & regresa_turno & "_" & Grado & "°_" & nvle & ".xls")
 
         objlibrolibro.Save()
         objlibrolibro.Close()
