@@ -884,7 +884,7 @@ fsu:
             nl = DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value.ToString()
             rs.MoveFirst()
             TextBox1.Text = rs.Fields("ALUMNO").Value
-            TextBox2.Text = rs.Fields("MATRICULA").Value
+            TextBox2.Text = rs.Fields("MATRICULA").Value & ""
             ' Each combo is cut down to its single current value, so neither the group nor the
             ' list number can change while editing. Leaving edit mode rebuilds both lists.
             ComboBox1.Items.Clear()
