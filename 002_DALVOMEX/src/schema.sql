@@ -6,7 +6,8 @@
 -- One row per student. The code reads columns by position (Form18.2: 0-11 and 59-62; Form9 copies
 -- 0-62), so the order is fixed: 12 key columns, the 46 item ratings (one character: "X" = not
 -- rated yet, "0".."3" = rating), one column the code never names, and the four area results
--- (AD / EPD / RA / SE; NULL = not captured yet).
+-- (AD / EPD / RA / SE; NULL = not captured yet). ALUMNO and MATRICULA have the sizes of Form13's
+-- boxes (70 and 13): a longer value is refused as Jet refuses it (multiple-step error).
 CREATE TABLE alumnos (
     ENTIDAD TEXT COLLATE NOCASE,
     CCT TEXT COLLATE NOCASE,
@@ -16,10 +17,10 @@ CREATE TABLE alumnos (
     FASE TEXT COLLATE NOCASE,
     GRADO TEXT COLLATE NOCASE,
     GRUPO TEXT COLLATE NOCASE,
-    ALUMNO TEXT COLLATE NOCASE,
+    ALUMNO TEXT(70) COLLATE NOCASE,
     NLISTA INTEGER,
     GENERO TEXT COLLATE NOCASE,
-    MATRICULA TEXT COLLATE NOCASE,
+    MATRICULA TEXT(13) COLLATE NOCASE,
     EIA1_C1_A1 TEXT COLLATE NOCASE,
     EIA1_C1_A2 TEXT COLLATE NOCASE,
     EIA1_C1_A3 TEXT COLLATE NOCASE,

@@ -234,6 +234,8 @@ Namespace ADODB
         Private ReadOnly ordinal As Integer
         Private ReadOnly kind As Holds
         Private ReadOnly _name As String
+        ' A text column's size, as TEXT(70) declares it; 0 when it has none.
+        Private ReadOnly size As Integer
 
         Friend Sub New(owner As Recordset, ordinal As Integer, name As String, declaredType As String)
             Me.owner = owner
@@ -242,6 +244,8 @@ Namespace ADODB
             Dim t As String = If(declaredType, "").ToUpperInvariant()
             If t.Contains("CHAR") OrElse t.Contains("TEXT") OrElse t.Contains("CLOB") Then
                 kind = Holds.Text
+                Dim m As Match = Regex.Match(t, "\((\d+)\)")
+                If m.Success Then size = CInt(m.Groups(1).Value)
             ElseIf t.Contains("INT") Then
                 kind = Holds.Whole
             ElseIf t.Contains("SINGLE") Then
@@ -282,11 +286,16 @@ Namespace ADODB
         End Function
 
         ' Numeric text goes into a numeric column as its number; anything else a numeric column
-        ' cannot hold is Jet's multiple-step error.
+        ' cannot hold, and text longer than its column's size, is Jet's multiple-step error.
         Private Function ToStore(value As Object) As Object
             If value Is Nothing OrElse IsDBNull(value) Then Return DBNull.Value
             If kind = Holds.Anything Then Return value
-            If kind = Holds.Text Then Return CStr(value)
+            If kind = Holds.Text Then
+                If size > 0 AndAlso CStr(value).Length > size Then
+                    Throw Fail(MultipleStep, "La operación de varios pasos generó errores: el campo '" & _name & "' admite " & size & " caracteres.")
+                End If
+                Return CStr(value)
+            End If
             Try
                 If TypeOf value Is String AndAlso Not IsNumeric(value) Then Throw New InvalidCastException()
                 Dim number As Double = CDbl(value)
