@@ -96,7 +96,7 @@ Public Class Form16
                 r_turno = "0"
         End Select
 
-        Label4.Text = "C:\SiCRER.24_25.SEPT\" & datos(0) & "." & r_turno & "_REPORTES\"
+        Label4.Text = ruta & datos(0) & "." & r_turno & "_RESULTADOS\"
         ' The PDFs go into this folder. Its name uses the same shift digit as the file names.
         carpetacct = datos(0) & "." & r_turno & "_RESULTADOS\"
 
@@ -140,9 +140,9 @@ Public Class Form16
         ' they would not appear until it ends.
         Application.DoEvents()
 
-        If Directory.Exists("C:\SiCRER.24_25.SEPT\" & carpetacct) Then
+        If Directory.Exists(ruta & carpetacct) Then
         Else
-            System.IO.Directory.CreateDirectory("C:\SiCRER.24_25.SEPT\" & carpetacct)
+            System.IO.Directory.CreateDirectory(ruta & carpetacct)
         End If
 
         '-------ALUMNOS--------'
@@ -154,7 +154,7 @@ Public Class Form16
         If datos(8) = "6" And datos(5) = "3" Then
             cryRpt.Load(ubicreporte & "res_est_f" & datos(8) & "a.rpt")
             With appField
-                .ServerName = "C:\SiCRER.24_25.SEPT\bd24.25.1.mdb"
+                .ServerName = ruta & "bd24.25.1.mdb"
                 .UserID = "Admin"
                 .Password = "DB_PASSWORD_PLACEHOLDER"
             End With
@@ -177,7 +177,7 @@ Public Class Form16
             cryRpt.Load(ubicreporte & "res_est_f" & datos(8) & ".rpt")
 
             With appField
-                .ServerName = "C:\SiCRER.24_25.SEPT\bd24.25.1.mdb"
+                .ServerName = ruta & "bd24.25.1.mdb"
                 .UserID = "Admin"
                 .Password = "DB_PASSWORD_PLACEHOLDER"
             End With
@@ -201,7 +201,7 @@ Public Class Form16
         '-------ESCUELA ENS--------'
         cryRpt.Load(ubicreporte & "res_esc_ens.rpt")
         With appField
-            .ServerName = "C:\SiCRER.24_25.SEPT\bd24.25.1.mdb"
+            .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
         End With
@@ -223,7 +223,7 @@ Public Class Form16
         '-------ESCUELA HYC--------'
         cryRpt.Load(ubicreporte & "res_esc_hyc.rpt")
         With appField
-            .ServerName = "C:\SiCRER.24_25.SEPT\bd24.25.1.mdb"
+            .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
         End With
@@ -245,7 +245,7 @@ Public Class Form16
         '-------ESCUELA LENGUAJE--------'
         cryRpt.Load(ubicreporte & "res_esc_len.rpt")
         With appField
-            .ServerName = "C:\SiCRER.24_25.SEPT\bd24.25.1.mdb"
+            .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
         End With
@@ -267,7 +267,7 @@ Public Class Form16
         '-------ESCUELA SPC--------'
         cryRpt.Load(ubicreporte & "res_esc_spc.rpt")
         With appField
-            .ServerName = "C:\SiCRER.24_25.SEPT\bd24.25.1.mdb"
+            .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
         End With
@@ -302,7 +302,7 @@ Public Class Form16
             rpt.ExportOptions.ExportFormatType = ExportFormatType.PortableDocFormat
             ' The full path is returned. The folder comes from carpetacct, which is set in
             ' Form16_Load, so the form must be loaded first.
-            ExportToPDF = "C:\SiCRER.24_25.SEPT\" & carpetacct & NombreArchivo
+            ExportToPDF = ruta & carpetacct & NombreArchivo
             ' An existing file of the same name is removed first, so each run replaces the
             ' previous PDF.
             If File.Exists(ExportToPDF) Then File.Delete(ExportToPDF)
