@@ -188,9 +188,9 @@ Public Class Form17
 
             rpt.ExportOptions.ExportDestinationType = ExportDestinationType.DiskFile
             rpt.ExportOptions.ExportFormatType = ExportFormatType.PortableDocFormat
-            ' Exports always go to this fixed folder. An existing file with the same name is
+            ' Exports always go to the data folder ruta. An existing file with the same name is
             ' deleted first, so repeated exports overwrite it.
-            destino = "C:\SiCRER.24_25.GARRARIO\" & NombreArchivo
+            destino = ruta & NombreArchivo
             If System.IO.File.Exists(destino) = True Then
                 System.IO.File.Delete(destino)
             End If
@@ -401,7 +401,7 @@ Public Class Form17
                         End If
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -461,7 +461,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_ens.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -492,7 +492,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_hyc.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -520,7 +520,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_len.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -548,7 +548,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_spc.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -605,7 +605,7 @@ Public Class Form17
                         End If
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -655,7 +655,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_ens.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -683,7 +683,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_hyc.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -712,7 +712,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_len.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
@@ -740,7 +740,7 @@ Public Class Form17
                         myReportDocument.Load(ubicreporte & "res_esc_spc.rpt") 'VISTA PREVIA
 
                         With myConnectionInfo
-                            .ServerName = "C:\SiCRER.24_25.GARRARIO\bd24.25.1.mdb"
+                            .ServerName = ruta & "bd24.25.1.mdb"
                             .UserID = "Admin"
                             .Password = "<DB_PASSWORD>"
                         End With
