@@ -832,7 +832,7 @@ Public Class Form17
         If ListBox1.Text = "" Then
             Exit Sub
         End If
-        If SELGRUPO = "ESCUELA" Then
+        If SELGRUPO = "ESCUELA" Or NREPORTE = 2 Then
             'MODIFICAR EL SISTEMA
             'ASIGNANDOLE UNA VARIABLE "NIVEL DE REPORTE"
             'POR EL MOMENTO SE PONE 2
