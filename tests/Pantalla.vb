@@ -148,7 +148,14 @@ Module Pantalla
                 f.DialogResult = If(clase = MessageBoxButtons.YesNo OrElse clase = MessageBoxButtons.YesNoCancel, Respuesta, DialogResult.OK)
             Else
                 Abiertos.Add(f.Name)
-                If Dialogos.ContainsKey(f.Name) Then Dialogos(f.Name)(f)
+                If Dialogos.ContainsKey(f.Name) Then
+                    ' A timer does not tick again while its Tick runs: a new one answers what the action opens.
+                    Dim ocupado = reloj
+                    reloj = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                    Dialogos(f.Name)(f)
+                    reloj.Dispose()
+                    reloj = ocupado
+                End If
                 If Not f.IsDisposed AndAlso f.Visible Then f.Close()
             End If
         Next
