@@ -2,8 +2,8 @@
 ' Form18.2.vb (EXPORTA_EXCEL) uses, with only the members it calls. The objects behind them are in
 ' Excel.vb: an application class with ProgId "Excel.Application" (found by
 ' CreateObject("Excel.Application")) whose workbooks SaveAs writes as real .xlsx content.
-' Form18.2 runs with Option Strict Off: the objects that Range's default property, EntireColumn
-' and Sheets return are used late bound (.Select(), .entirecolumn.autofit).
+' Form18.2 runs with Option Strict Off: the objects that Range's default property and Sheets
+' return are used late bound (.Select(), .entirecolumn.autofit).
 
 Namespace Microsoft.Office.Interop.Excel
 
@@ -28,7 +28,7 @@ Namespace Microsoft.Office.Interop.Excel
     End Interface
 
     Public Interface Sheets
-        ''' <summary>A sheet by name (without regard to case) or by 1-based position.</summary>
+        ''' <summary>A sheet by name (without regard to case).</summary>
         Default ReadOnly Property Item(Index As Object) As Object
     End Interface
 
@@ -41,11 +41,11 @@ Namespace Microsoft.Office.Interop.Excel
     Public Interface Range
         ''' <summary>
         ''' On Cells: Cells(row, column), get (a one-cell Range) or set (the cell's value). On
-        ''' Columns: Columns("H:H") or Columns(8), a range of whole columns.
+        ''' Columns: Columns("H:H"), one whole column.
         ''' </summary>
         Default Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object
         ''' <summary>Excel number format, "@" being text.</summary>
-        Property NumberFormat As Object
+        WriteOnly Property NumberFormat As Object
         ReadOnly Property EntireColumn As Range
         Function [Select]() As Object
         Function AutoFit() As Object
