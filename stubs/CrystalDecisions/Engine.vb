@@ -5,8 +5,7 @@
 ' selection formula and the rows of the formula's table that the formula selects, read from the
 ' logged-on .mdb, which is an SQLite file here. Export writes that rendering as a PDF file;
 ' PrintToPrinter hands it to the printer stand-in, a folder named by the setting
-' CarpetaImpresora. Only the members that Form16.vb, Form17.vb and Form18.3.vb use are here, plus
-' Close and Dispose for the preview form.
+' CarpetaImpresora. Only the members that Form16.vb, Form17.vb and Form20.vb use are here.
 
 Imports System.IO
 Imports CrystalDecisions.Shared
@@ -15,8 +14,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     ''' <summary>A report: the .rpt it was loaded from, its tables' logons and its formula.</summary>
     Public Class ReportDocument
-        Implements IDisposable
-
         Private _ruta As String
         Private _database As Database
         Private _formula As String = ""
@@ -27,18 +24,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
         ''' report: its tables get new, empty logons and the formula is cleared.
         ''' </summary>
         Public Sub Load(filename As String)
-            If String.IsNullOrWhiteSpace(filename) Then
-                Throw New ArgumentException("Ruta de reporte no válida.", NameOf(filename))
-            End If
             _ruta = filename
             _formula = ""
-            _exportOptions = New ExportOptions
             _database = New Database(Informe.TablasDelReporte(Informe.NombreDeArchivo(filename)))
         End Sub
 
         Public ReadOnly Property Database As Database
             Get
-                Cargado()
                 Return _database
             End Get
         End Property
@@ -49,8 +41,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 Return _formula
             End Get
             Set(value As String)
-                Cargado()
-                _formula = If(value, "")
+                _formula = value
             End Set
         End Property
 
@@ -62,47 +53,22 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         ''' <summary>
         ''' Writes the rendering as a PDF to ExportOptions.DestinationOptions.DiskFileName (a
-        ''' DiskFileDestinationOptions); destination must be DiskFile and format PortableDocFormat.
+        ''' DiskFileDestinationOptions).
         ''' </summary>
         Public Sub Export()
-            Cargado()
-            If _exportOptions.ExportDestinationType <> ExportDestinationType.DiskFile Then
-                Throw New NotSupportedException("Sólo se exporta a un archivo en disco (ExportDestinationType.DiskFile).")
-            End If
-            If _exportOptions.ExportFormatType <> ExportFormatType.PortableDocFormat Then
-                Throw New NotSupportedException("Sólo se exporta en PDF (ExportFormatType.PortableDocFormat).")
-            End If
-            Dim opciones = TryCast(_exportOptions.DestinationOptions, DiskFileDestinationOptions)
-            If opciones Is Nothing OrElse String.IsNullOrWhiteSpace(opciones.DiskFileName) Then
-                Throw New InvalidOperationException("Falta el nombre del archivo de destino (DiskFileDestinationOptions.DiskFileName).")
-            End If
-            Dim lineas = Renderiza()
-            Informe.EscribePdf(Informe.Ruta(opciones.DiskFileName), NombreReporte, lineas, 1, 0, 0)
+            Dim opciones As DiskFileDestinationOptions = _exportOptions.DestinationOptions
+            Informe.EscribePdf(Informe.Ruta(opciones.DiskFileName), NombreReporte, Renderiza())
         End Sub
 
         ''' <summary>
-        ''' Printer stand-in: writes the rendering (nCopies times, pages startPageN to endPageN, 0
-        ''' and 0 meaning all) as one PDF print job into the folder named by the setting
-        ''' CarpetaImpresora, created if missing. Job files are named
-        ''' yyyyMMdd-HHmmss-fff_NNN_«report».pdf, so they sort in printing order.
+        ''' Printer stand-in: writes the rendering (the callers print one copy of all pages) as one
+        ''' PDF print job into the folder named by the setting CarpetaImpresora, created if missing.
+        ''' Job files are named yyyyMMdd-HHmmss-fff_NNN_«report».pdf, so they sort in printing order.
         ''' </summary>
         Public Sub PrintToPrinter(nCopies As Integer, collated As Boolean, startPageN As Integer, endPageN As Integer)
-            Cargado()
-            Dim lineas = Renderiza()
             Dim carpeta = Informe.CarpetaImpresora()
             Directory.CreateDirectory(carpeta)
-            Dim archivo = Informe.NombreTrabajo(carpeta, NombreReporte)
-            Informe.EscribePdf(archivo, NombreReporte, lineas, Math.Max(1, nCopies), startPageN, endPageN)
-        End Sub
-
-        Public Sub Close()
-            _ruta = Nothing
-            _database = Nothing
-            _formula = ""
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Close()
+            Informe.EscribePdf(Informe.NombreTrabajo(carpeta, NombreReporte), NombreReporte, Renderiza())
         End Sub
 
         ' ---- used by the viewer and by Export/PrintToPrinter -------------------------------
@@ -115,15 +81,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         ''' <summary>The plain rendering, one string per line.</summary>
         Friend Function Renderiza() As List(Of String)
-            Cargado()
             Return Informe.Renderiza(NombreReporte, _formula, _database.Tables)
         End Function
-
-        Private Sub Cargado()
-            If _database Is Nothing Then
-                Throw New InvalidOperationException("No se ha cargado ningún reporte (ReportDocument.Load).")
-            End If
-        End Sub
     End Class
 
     ''' <summary>The database of a report: its tables.</summary>
@@ -183,9 +142,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         ''' <summary>Takes the logon; its ConnectionInfo.ServerName is the database file.</summary>
         Public Sub ApplyLogOnInfo(logonInfo As TableLogOnInfo)
-            If logonInfo Is Nothing Then Throw New ArgumentNullException(NameOf(logonInfo))
             _logOnInfo = logonInfo
-            Conexion = If(logonInfo.ConnectionInfo Is Nothing, New ConnectionInfo, logonInfo.ConnectionInfo.Copia())
+            Conexion = logonInfo.ConnectionInfo.Copia()
         End Sub
     End Class
 

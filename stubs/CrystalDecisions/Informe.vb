@@ -9,8 +9,7 @@ Imports System.Configuration
 Imports System.Globalization
 Imports System.IO
 Imports System.Linq
-Imports System.Text
-Imports CrystalDecisions.Shared
+Imports System.Text.RegularExpressions
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf
 Imports Mono.Data.Sqlite
@@ -28,14 +27,12 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         ''' <summary>A path with \ and / taken alike, turned into this system's separators.</summary>
         Friend Function Ruta(p As String) As String
-            If p Is Nothing Then Return Nothing
             If Path.DirectorySeparatorChar = "/"c Then Return p.Replace("\"c, "/"c)
             Return p.Replace("/"c, "\"c)
         End Function
 
         ''' <summary>File name of a path written with \ or /.</summary>
         Friend Function NombreDeArchivo(p As String) As String
-            If p Is Nothing Then Return ""
             Dim i = p.LastIndexOfAny({"\"c, "/"c})
             Return p.Substring(i + 1)
         End Function
@@ -62,7 +59,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
         ''' <summary>A new file name for one print job in the printer folder.</summary>
         Friend Function NombreTrabajo(carpeta As String, reporte As String) As String
             Dim baseNombre = Path.GetFileNameWithoutExtension(reporte)
-            If baseNombre = "" Then baseNombre = "reporte"
             Do
                 Dim n = Threading.Interlocked.Increment(_trabajos)
                 Dim archivo = Path.Combine(carpeta, DateTime.Now.ToString("yyyyMMdd-HHmmss-fff", CultureInfo.InvariantCulture) &
@@ -73,36 +69,22 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         ' ---- rendering ----------------------------------------------------------------------
 
+        ''' <summary>
+        ''' One condition of a record-selection formula as the callers write it: {table.FIELD} =
+        ''' 'text', the conditions joined by and.
+        ''' </summary>
+        Private ReadOnly Condicion As New Regex("\{(\w+)\.(\w+)\}\s*=\s*'([^']*)'")
+
         Friend Function Renderiza(nombre As String, formula As String, tablas As Tables) As List(Of String)
             Dim lineas As New List(Of String)
             lineas.Add("Reporte: " & nombre)
-            lineas.Add("Fórmula de selección: " & If(formula = "", "(ninguna)", formula))
+            lineas.Add("Fórmula de selección: " & formula)
 
-            Dim tabla As String = Nothing
-            Dim where = TraduceFormula(formula, tabla)
-            Dim listaTablas = tablas.ToList()
-            If tabla Is Nothing Then
-                If listaTablas.Count = 0 Then Throw New InvalidOperationException("El reporte no tiene tablas.")
-                tabla = listaTablas(0).Nombre
-            End If
+            Dim condiciones = Condicion.Matches(formula).Cast(Of Match)().ToList()
+            Dim tabla = condiciones(0).Groups(1).Value
+            Dim conexion = tablas.First(Function(t) String.Equals(t.Nombre, tabla, StringComparison.OrdinalIgnoreCase)).Conexion
 
-            ' The logon of the formula's table, else of any table of the report.
-            Dim conexion As ConnectionInfo = Nothing
-            For Each t In listaTablas
-                If t.Conexion IsNot Nothing AndAlso String.Equals(t.Nombre, tabla, StringComparison.OrdinalIgnoreCase) Then conexion = t.Conexion
-            Next
-            If conexion Is Nothing Then
-                conexion = listaTablas.Where(Function(t) t.Conexion IsNot Nothing).Select(Function(t) t.Conexion).FirstOrDefault()
-            End If
-            If conexion Is Nothing OrElse String.IsNullOrWhiteSpace(conexion.ServerName) Then
-                Throw New InvalidOperationException("Error al iniciar sesión: no se aplicó ninguna conexión a las tablas del reporte " & nombre & ".")
-            End If
-            Dim archivoBd = Ruta(conexion.ServerName)
-            If Not File.Exists(archivoBd) Then
-                Throw New InvalidOperationException("Error al iniciar sesión: no se encuentra la base de datos " & conexion.ServerName & ".")
-            End If
-
-            Dim filas = LeeFilas(archivoBd, tabla, where)
+            Dim filas = LeeFilas(Ruta(conexion.ServerName), tabla, condiciones)
             lineas.Add("Tabla: " & tabla & " - " & filas.Count.ToString(CultureInfo.InvariantCulture) & " registro(s)")
             lineas.Add("")
             Dim n = 0
@@ -113,23 +95,23 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Return lineas
         End Function
 
-        ''' <summary>Rows as "COLUMN: value" texts, in the table's order.</summary>
-        Private Function LeeFilas(archivoBd As String, tabla As String, where As String) As List(Of List(Of String))
+        ''' <summary>
+        ''' Rows as "COLUMN: value" texts, in the table's order. Text compares without regard to
+        ''' case, as Jet does.
+        ''' </summary>
+        Private Function LeeFilas(archivoBd As String, tabla As String, condiciones As List(Of Match)) As List(Of List(Of String))
             Dim cs As New SqliteConnectionStringBuilder With {.DataSource = archivoBd, .ReadOnly = True, .FailIfMissing = True}
-            Dim sql = "SELECT * FROM " & Identificador(tabla) & If(where = "", "", " WHERE " & where)
             Dim filas As New List(Of List(Of String))
             Using cn As New SqliteConnection(cs.ConnectionString)
                 cn.Open()
-                Dim lector As SqliteDataReader
-                Dim cmd As New SqliteCommand(sql & " ORDER BY rowid", cn)
-                Try
-                    lector = cmd.ExecuteReader()
-                Catch ex As SqliteException
-                    ' A table without rowid: keep SQLite's own order.
-                    cmd = New SqliteCommand(sql, cn)
-                    lector = cmd.ExecuteReader()
-                End Try
-                Using lector
+                Dim cmd As New SqliteCommand(cn)
+                Dim where As New List(Of String)
+                For k = 0 To condiciones.Count - 1
+                    where.Add("""" & condiciones(k).Groups(2).Value & """ = @p" & k & " COLLATE NOCASE")
+                    cmd.Parameters.AddWithValue("@p" & k, condiciones(k).Groups(3).Value)
+                Next
+                cmd.CommandText = "SELECT * FROM """ & tabla & """ WHERE " & String.Join(" AND ", where) & " ORDER BY rowid"
+                Using lector = cmd.ExecuteReader()
                     While lector.Read()
                         Dim fila As New List(Of String)
                         For i = 0 To lector.FieldCount - 1
@@ -146,124 +128,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return ""
             Dim s = Convert.ToString(v, CultureInfo.InvariantCulture)
             Return s.Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " ")
-        End Function
-
-        Private Function Identificador(nombre As String) As String
-            Return """" & nombre.Replace("""", """""") & """"
-        End Function
-
-        ''' <summary>
-        ''' Turns a Crystal record-selection formula into an SQL WHERE clause. Understood: fields
-        ''' {table.FIELD}, 'text' and "text" literals, numbers, = &lt;&gt; &lt; &gt; &lt;= &gt;=, and, or,
-        ''' not, true, false and parentheses. Text compares without regard to case, as Jet does.
-        ''' tabla gets the table the fields name (Nothing when the formula names none).
-        ''' </summary>
-        Friend Function TraduceFormula(formula As String, ByRef tabla As String) As String
-            tabla = Nothing
-            If String.IsNullOrWhiteSpace(formula) Then Return ""
-            Dim sb As New StringBuilder
-            Dim i = 0
-            Dim f = formula
-            While i < f.Length
-                Dim c = f(i)
-                If Char.IsWhiteSpace(c) Then
-                    i += 1
-                    Continue While
-                End If
-                Select Case c
-                    Case "{"c
-                        Dim fin = f.IndexOf("}"c, i)
-                        If fin < 0 Then Throw ErrorFormula(formula, "falta '}'")
-                        Dim campo = f.Substring(i + 1, fin - i - 1).Trim()
-                        Dim punto = campo.IndexOf("."c)
-                        If punto <= 0 OrElse punto = campo.Length - 1 Then Throw ErrorFormula(formula, "campo no válido {" & campo & "}")
-                        Dim t = campo.Substring(0, punto).Trim()
-                        If tabla Is Nothing Then
-                            tabla = t
-                        ElseIf Not String.Equals(tabla, t, StringComparison.OrdinalIgnoreCase) Then
-                            Throw ErrorFormula(formula, "nombra más de una tabla")
-                        End If
-                        Agrega(sb, Identificador(campo.Substring(punto + 1).Trim()))
-                        i = fin + 1
-                    Case "'"c, """"c
-                        Dim valor As New StringBuilder
-                        Dim j = i + 1
-                        Dim cerrada = False
-                        While j < f.Length
-                            If f(j) = c Then
-                                If j + 1 < f.Length AndAlso f(j + 1) = c Then
-                                    valor.Append(c)
-                                    j += 2
-                                    Continue While
-                                End If
-                                cerrada = True
-                                Exit While
-                            End If
-                            valor.Append(f(j))
-                            j += 1
-                        End While
-                        If Not cerrada Then Throw ErrorFormula(formula, "texto sin cerrar")
-                        Agrega(sb, "'" & valor.ToString().Replace("'", "''") & "' COLLATE NOCASE")
-                        i = j + 1
-                    Case "("c, ")"c, "="c
-                        Agrega(sb, c.ToString())
-                        i += 1
-                    Case "<"c
-                        If i + 1 < f.Length AndAlso (f(i + 1) = ">"c OrElse f(i + 1) = "="c) Then
-                            Agrega(sb, f.Substring(i, 2))
-                            i += 2
-                        Else
-                            Agrega(sb, "<")
-                            i += 1
-                        End If
-                    Case ">"c
-                        If i + 1 < f.Length AndAlso f(i + 1) = "="c Then
-                            Agrega(sb, ">=")
-                            i += 2
-                        Else
-                            Agrega(sb, ">")
-                            i += 1
-                        End If
-                    Case Else
-                        If Char.IsDigit(c) OrElse (c = "."c AndAlso i + 1 < f.Length AndAlso Char.IsDigit(f(i + 1))) Then
-                            Dim j = i
-                            While j < f.Length AndAlso (Char.IsDigit(f(j)) OrElse f(j) = "."c)
-                                j += 1
-                            End While
-                            Agrega(sb, f.Substring(i, j - i))
-                            i = j
-                        ElseIf Char.IsLetter(c) Then
-                            Dim j = i
-                            While j < f.Length AndAlso (Char.IsLetterOrDigit(f(j)) OrElse f(j) = "_"c)
-                                j += 1
-                            End While
-                            Dim palabra = f.Substring(i, j - i).ToLowerInvariant()
-                            Select Case palabra
-                                Case "and", "or", "not"
-                                    Agrega(sb, palabra.ToUpperInvariant())
-                                Case "true"
-                                    Agrega(sb, "1")
-                                Case "false"
-                                    Agrega(sb, "0")
-                                Case Else
-                                    Throw ErrorFormula(formula, "no se entiende '" & f.Substring(i, j - i) & "'")
-                            End Select
-                            i = j
-                        Else
-                            Throw ErrorFormula(formula, "no se entiende '" & c & "'")
-                        End If
-                End Select
-            End While
-            Return sb.ToString()
-        End Function
-
-        Private Sub Agrega(sb As StringBuilder, parte As String)
-            If sb.Length > 0 Then sb.Append(" "c)
-            sb.Append(parte)
-        End Sub
-
-        Private Function ErrorFormula(formula As String, motivo As String) As Exception
-            Return New InvalidOperationException("Error en la fórmula de selección (" & motivo & "): " & formula)
         End Function
 
         ' ---- PDF ----------------------------------------------------------------------------
@@ -298,21 +162,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Return salida
         End Function
 
-        ''' <summary>
-        ''' Writes the lines as a PDF (Letter, Courier 8): copias times the pages desde to hasta
-        ''' (0 and 0: all pages). Nothing is written when the range holds no page.
-        ''' </summary>
-        Friend Sub EscribePdf(archivo As String, titulo As String, lineas As List(Of String), copias As Integer, desde As Integer, hasta As Integer)
+        ''' <summary>Writes the lines as a PDF (Letter, Courier 8).</summary>
+        Friend Sub EscribePdf(archivo As String, titulo As String, lineas As List(Of String))
             Dim ajustadas = Ajusta(lineas)
             Dim paginas As New List(Of List(Of String))
             For k = 0 To ajustadas.Count - 1 Step LineasPorPagina
                 paginas.Add(ajustadas.GetRange(k, Math.Min(LineasPorPagina, ajustadas.Count - k)))
             Next
-            If paginas.Count = 0 Then paginas.Add(New List(Of String))
             Dim total = paginas.Count
-            Dim primera = If(desde <= 0, 1, desde)
-            Dim ultima = If(hasta <= 0, total, Math.Min(hasta, total))
-            If primera > ultima Then Return
 
             Dim bytes As Byte()
             Using ms As New MemoryStream()
@@ -324,23 +181,19 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 Dim fuente = BaseFont.CreateFont(BaseFont.COURIER, BaseFont.CP1252, BaseFont.NOT_EMBEDDED)
                 Dim cb = writer.DirectContent
                 Dim alto = PageSize.LETTER.Height
-                Dim nueva = False
-                For copia = 1 To copias
-                    For p = primera To ultima
-                        If nueva Then doc.NewPage()
-                        nueva = True
-                        cb.BeginText()
-                        cb.SetFontAndSize(fuente, 8)
-                        Dim y = alto - 40
-                        For Each linea In paginas(p - 1)
-                            cb.SetTextMatrix(36, y)
-                            cb.ShowText(linea)
-                            y -= 10.5F
-                        Next
-                        cb.SetTextMatrix(36, 24)
-                        cb.ShowText(titulo & " - Página " & p.ToString(CultureInfo.InvariantCulture) & " de " & total.ToString(CultureInfo.InvariantCulture))
-                        cb.EndText()
+                For p = 1 To total
+                    If p > 1 Then doc.NewPage()
+                    cb.BeginText()
+                    cb.SetFontAndSize(fuente, 8)
+                    Dim y = alto - 40
+                    For Each linea In paginas(p - 1)
+                        cb.SetTextMatrix(36, y)
+                        cb.ShowText(linea)
+                        y -= 10.5F
                     Next
+                    cb.SetTextMatrix(36, 24)
+                    cb.ShowText(titulo & " - Página " & p.ToString(CultureInfo.InvariantCulture) & " de " & total.ToString(CultureInfo.InvariantCulture))
+                    cb.EndText()
                 Next
                 doc.Close()
                 bytes = ms.ToArray()

@@ -1,5 +1,5 @@
 ' Stand-in for the CrystalDecisions.Shared namespace of the Crystal Reports runtime (the logon and
-' export option types). Only the members that Form16.vb, Form17.vb and Form18.3.vb use are here;
+' export option types). Only the members that Form16.vb, Form17.vb and Form20.vb use are here;
 ' the report itself is rendered by ReportDocument (Engine.vb) in this same assembly.
 
 Namespace CrystalDecisions.Shared
@@ -28,12 +28,10 @@ Namespace CrystalDecisions.Shared
     End Class
 
     Public Enum ExportDestinationType
-        NoDestination = 0
         DiskFile = 1
     End Enum
 
     Public Enum ExportFormatType
-        NoFormat = 0
         PortableDocFormat = 1
     End Enum
 
@@ -44,8 +42,8 @@ Namespace CrystalDecisions.Shared
 
     ''' <summary>Destination, format and destination options of ReportDocument.Export.</summary>
     Public Class ExportOptions
-        Public Property ExportDestinationType As ExportDestinationType = ExportDestinationType.NoDestination
-        Public Property ExportFormatType As ExportFormatType = ExportFormatType.NoFormat
+        Public Property ExportDestinationType As ExportDestinationType
+        Public Property ExportFormatType As ExportFormatType
         Public Property DestinationOptions As Object
     End Class
 

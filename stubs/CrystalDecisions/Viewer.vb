@@ -8,15 +8,11 @@ Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace CrystalDecisions.Windows.Forms
 
-    ''' <summary>
-    ''' A control showing its ReportSource (a loaded ReportDocument) as read-only text. If the
-    ''' report cannot be rendered (no logon, missing database, bad formula) the text says so.
-    ''' </summary>
+    ''' <summary>A control showing its ReportSource (a loaded ReportDocument) as read-only text.</summary>
     Public Class CrystalReportViewer
         Inherits UserControl
 
         Private ReadOnly _texto As TextBox
-        Private _reportSource As Object
 
         Public Sub New()
             _texto = New TextBox With {
@@ -33,38 +29,13 @@ Namespace CrystalDecisions.Windows.Forms
             Controls.Add(_texto)
         End Sub
 
-        ''' <summary>The report shown; setting it renders it at once (and again when shown).</summary>
-        Public Property ReportSource As Object
-            Get
-                Return _reportSource
-            End Get
+        ''' <summary>The report shown: Form20 sets it last, once the report is ready.</summary>
+        Public WriteOnly Property ReportSource As Object
             Set(value As Object)
-                _reportSource = value
-                Muestra()
+                _texto.Text = String.Join(Environment.NewLine, CType(value, ReportDocument).Renderiza())
+                _texto.Select(0, 0)
             End Set
         End Property
-
-        ''' <summary>Renders again when first shown, in case the report changed after it was set.</summary>
-        Protected Overrides Sub OnLoad(e As EventArgs)
-            MyBase.OnLoad(e)
-            If _reportSource IsNot Nothing Then Muestra()
-        End Sub
-
-        Private Sub Muestra()
-            _texto.Text = Renderiza(_reportSource)
-            _texto.Select(0, 0)
-        End Sub
-
-        Private Shared Function Renderiza(fuente As Object) As String
-            If fuente Is Nothing Then Return ""
-            Dim reporte = TryCast(fuente, ReportDocument)
-            If reporte Is Nothing Then Return "Origen de reporte no admitido: " & fuente.ToString()
-            Try
-                Return String.Join(Environment.NewLine, reporte.Renderiza())
-            Catch ex As Exception
-                Return "Reporte: " & reporte.NombreReporte & Environment.NewLine & "Error: " & ex.Message
-            End Try
-        End Function
     End Class
 
 End Namespace
