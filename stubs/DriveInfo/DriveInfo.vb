@@ -58,16 +58,14 @@ Namespace Global.System.IO
         ''' <summary>The folder followed by "\", like "E:\".</summary>
         Public ReadOnly Property Name As String
             Get
-                If _carpeta.EndsWith("\") Then Return _carpeta
                 Return _carpeta & "\"
             End Get
         End Property
 
-        ''' <summary>The folder's own name; fails like Windows when the drive is not ready.</summary>
+        ''' <summary>The folder's own name.</summary>
         Public ReadOnly Property VolumeLabel As String
             Get
-                If Not IsReady Then Throw New IOException("El dispositivo no está listo: " & Name)
-                Return Path.GetFileName(_carpeta.TrimEnd("/"c, "\"c))
+                Return Path.GetFileName(_carpeta)
             End Get
         End Property
 
