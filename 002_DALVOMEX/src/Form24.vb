@@ -19,10 +19,6 @@ Public Class Form24
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim separa() As String
-        If ListBox1.SelectedIndex < 0 Then
-            MsgBox("¡ DEBE SELECCIONAR UNA ESCUELA DE LA LISTA !", MsgBoxStyle.Information, "INFORMACIÓN PARA EL USUARIO")
-            Exit Sub
-        End If
         separa = Split(ListBox1.Text, " - ")
         Form2.TextBox1.Text = separa(0)
         If Form2.TextBox1.ForeColor = Color.LightGray Then
@@ -30,10 +26,6 @@ Public Class Form24
         End If
         Form2.ComboBox1.Text = separa(1)
         Me.Close()
-    End Sub
-
-    Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
-        Button1.PerformClick()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
