@@ -121,6 +121,10 @@ Public Class EstudiantesPruebas
                                              Clic(t.Button1)
                                              Espera(1000)
                                              lista = Nombres(t.DataGridView1)
+                                             ' Another group: the gender goes back to the first choice.
+                                             t.ComboBox1.Text = "B"
+                                             t.TextBox1.Text = "EVA"
+                                             Clic(t.Button1)
                                              Clic(t.Button2)
                                          End Sub
                     Dialogos("Form23") = Sub(d)
@@ -130,7 +134,7 @@ Public Class EstudiantesPruebas
                     Clic(F.Form4.Button1)
                     Assert.Equal({"Form23", "Form13"}, Abiertos)
                     Assert.Equal({"¡ PARA CONTINUAR CON LA CAPTURA, ASIGNAR EL NOMBRE DEL ESTUDIANTE !", "! EL NÚMERO DE LISTA QUE INTENTA INGRESAR YA EXISTE EN BASE DE DATOS ¡" & vbCrLf & "- ASIGNAR OTRO NÚMERO"}, Mensajes)
-                    Assert.Equal("A1 ANA NIÑA 123, A2 LUIS NIÑO 0", Alumnos())
+                    Assert.Equal("A1 ANA NIÑA 123, A2 LUIS NIÑO 0, B1 EVA NIÑA 0", Alumnos())
                     Assert.Equal("3", siguiente)
                     Assert.Equal("ANA,LUIS", lista)
                     ' Primary 3rd-4th grade: 26 items to rate, EIA1_C1_B3 among them, EIA1_C5_A1 not.
@@ -159,11 +163,16 @@ Public Class EstudiantesPruebas
                                              t.TextBox2.Text = "77"
                                              Clic(t.Button1)
                                              despues = t.Button1.Text & " " & t.ComboBox2.Text
+                                             ' Picked while the grid still refreshes: the refresh moves the grid's current row.
+                                             Fila(t.DataGridView1, 1)
+                                             Espera(1000)
+                                             t.TextBox2.Text = "88"
+                                             Clic(t.Button1)
                                          End Sub
                     Dialogos("Form23") = Sub(d) Clic(F.Form23.Button1)
                     Clic(F.Form4.Button1)
                     Assert.Equal("MODIFICAR True 2 LUIS NIÑO 0", elegido)
-                    Assert.Equal("A1 ANA NIÑA 0, A2 LUISA NIÑA 77", Alumnos())
+                    Assert.Equal("A1 ANA NIÑA 0, A2 LUISA NIÑA 88", Alumnos())
                     Assert.Equal("GRABAR 3", despues)
                 End Sub)
     End Sub
@@ -177,8 +186,9 @@ Public Class EstudiantesPruebas
                     Dim conNo As String = "", lista As String = ""
                     Dialogos("Form13") = Sub(d)
                                              Dim t = F.Form13
+                                             ' Picked while the grid still refreshes: the refresh moves the grid's current row.
+                                             Fila(t.DataGridView1, 1)
                                              Espera(1000)
-                                             Fila(t.DataGridView1, 0)
                                              Respuesta = DialogResult.No
                                              Clic(t.Button3)
                                              conNo = Alumnos()
@@ -192,8 +202,8 @@ Public Class EstudiantesPruebas
                     Dim pregunta As String = "¡ SE ELIMINARÁ EL ESTUDIANTE SELECCIONADO !" & vbCrLf & "- DESEA CONTINUAR ?"
                     Assert.Equal({pregunta, pregunta}, Mensajes)
                     Assert.Equal("A1 ANA NIÑA 0, A2 LUIS NIÑO 0", conNo)
-                    Assert.Equal("A2 LUIS NIÑO 0", Alumnos())
-                    Assert.Equal("LUIS GRABAR", lista)
+                    Assert.Equal("A1 ANA NIÑA 0", Alumnos())
+                    Assert.Equal("ANA GRABAR", lista)
                 End Sub)
     End Sub
 

@@ -194,6 +194,7 @@ Public Class Form13
                 Else
                     MsgBox("! EL NÚMERO DE LISTA QUE INTENTA INGRESAR YA EXISTE EN BASE DE DATOS ¡" & vbCrLf & "- ASIGNAR OTRO NÚMERO", vbOKOnly + vbExclamation, "INFORMACIÓN PARA EL USUARIO")
                     TextBox1.Focus()
+                    rs.Close()
                     Exit Sub
                 End If
                 rs.Close()
@@ -372,9 +373,10 @@ Public Class Form13
             Case Else
                 rs = Nothing
                 rs = New ADODB.Recordset
-                ' The row is found by the NLISTA in the selected grid row. During editing
-                ' ComboBox2 holds only that same number, so NLISTA is written back unchanged.
-                rs.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                ' The row is found by the NLISTA of the student picked in the grid, which ComboBox2
+                ' alone holds during editing (a grid refresh may move the grid's current row), so
+                ' NLISTA is written back unchanged.
+                rs.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, CDbl(ComboBox2.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 longru = rs.RecordCount
                 If longru = 0 Then
                 Else
@@ -412,7 +414,8 @@ Public Class Form13
 
                 ' CellClick cut ComboBox1 down to the edited group alone. ga keeps that group
                 ' while the full list is rebuilt, and setting the text again raises
-                ' SelectedIndexChanged, which clears the fields.
+                ' SelectedIndexChanged, which clears the fields and sets Label5 to its updating
+                ' text, so the success text is set again.
                 ga = ComboBox1.Text
                 ComboBox1.Items.Clear()
                 ComboBox2.Items.Clear()
@@ -427,6 +430,7 @@ Public Class Form13
                 Next
 
                 ComboBox1.Text = ga
+                Label5.Text = "MODIFICADO CON ÉXITO"
 
                 For f = 1 To 99
                     ComboBox2.Items.Add(f)
@@ -499,11 +503,13 @@ proxi:
             Case Else
                 cad = MsgBox("¡ SE ELIMINARÁ EL ESTUDIANTE SELECCIONADO !" & vbCrLf & "- DESEA CONTINUAR ?", vbYesNo, "INFORMACIÓN PARA EL USUARIO")
                 If cad = vbYes Then
-                    ' Deletes by the list number in the selected grid row, within this school,
-                    ' shift, grade and group. The shown refresh burst updates the grid afterwards.
-                    ComandoAlumnos("Delete * From Alumnos Where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value).Execute()
+                    ' Deletes by the list number of the student picked in the grid (ComboBox2),
+                    ' within this school, shift, grade and group, then leaves edit mode as a
+                    ' click on the form does. The shown refresh burst updates the grid afterwards.
+                    ComandoAlumnos("Delete * From Alumnos Where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, CDbl(ComboBox2.Text)).Execute()
                     Button1.Text = "GRABAR"
                     Button3.Enabled = False
+                    Form13_Click(sender, e)
                 Else
                     GoTo salir
                 End If
@@ -780,7 +786,7 @@ fsu:
     Public Sub regenera()
         TextBox1.Text = ""
         TextBox2.Text = "0"
-        ComboBox3.Text = "M"
+        ComboBox3.Text = IIf(datos(8) = "6", "MUJER", "NIÑA")
         TextBox1.Focus()
 
     End Sub
