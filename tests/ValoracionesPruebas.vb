@@ -196,6 +196,21 @@ Public Class ValoracionesPruebas
                 End Sub)
     End Sub
 
+    ''' <summary>
+    ''' With no students the review opens empty, its buttons off (the keyboard reaches the button
+    ''' under the cover, as for the capture).
+    ''' </summary>
+    <Fact>
+    Public Sub Revisar_SinAlumnos_AbreVacio()
+        Ejecuta(Sub()
+                    AlMenu("09DPR0001A", "MATUTINO", "PRIMARIA", "4")
+                    F.Form4.Button3.PerformClick()
+                    Assert.True(F.Form15.Visible)
+                    Assert.Equal(0, F.Form15.ComboBox1.Items.Count)
+                    Assert.False(F.Form15.Button1.Enabled OrElse F.Form15.Button2.Enabled)
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub Revisar_RojoSinCapturar_AzulRepetidos_CuentaPorGrupo_YRegresaAlMenu()
         Ejecuta(Sub()

@@ -91,19 +91,24 @@ Public Class Form15
         ' Distinct groups for this cct, grade and turno, sorted ascending, so the list holds each
         ' group once.
         rs.Open(ComandoAlumnos("Select distinct(grupo) From alumnos Where cct = ? and Grado = ? and turno = ? order by grupo asc", datos(0), datos(5), datos(6)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        ' MoveFirst needs at least one group for this cct, grade and turno. On an empty recordset
-        ' ADO raises an error here.
-        rs.MoveFirst()
-        While Not rs.EOF
-            ' Items.Add does not change the selection, so no reload runs while the list is filled.
-            ComboBox1.Items.Add(rs.Fields("grupo").Value)
-            rs.MoveNext()
-        End While
-        rs.MoveFirst()
-        ' With DropDownList style, setting Text to an item's text selects that item and raises
-        ' SelectedIndexChanged. That is what fills the grid the first time, through actualiza and
-        ' DUPLICADOS. The first group in ascending order is the one shown.
-        ComboBox1.Text = rs.Fields("grupo").Value
+        ' With no group for this cct, grade and turno the list and the grid stay empty, and there
+        ' is no student to edit or delete.
+        If rs.RecordCount = 0 Then
+            Button2.Enabled = False
+            Button1.Enabled = False
+        Else
+            rs.MoveFirst()
+            While Not rs.EOF
+                ' Items.Add does not change the selection, so no reload runs while the list is filled.
+                ComboBox1.Items.Add(rs.Fields("grupo").Value)
+                rs.MoveNext()
+            End While
+            rs.MoveFirst()
+            ' With DropDownList style, setting Text to an item's text selects that item and raises
+            ' SelectedIndexChanged. That is what fills the grid the first time, through actualiza and
+            ' DUPLICADOS. The first group in ascending order is the one shown.
+            ComboBox1.Text = rs.Fields("grupo").Value
+        End If
         rs.Close()
         rs = Nothing
     End Sub
@@ -1027,10 +1032,11 @@ Public Class Form15
 
     End Sub
     ''' <summary>
-    ''' Any click in the grid enables editing and deleting. Both handlers act on
-    ''' DataGridView1.CurrentRow.
+    ''' A click on a student's row enables editing and deleting; a click on a column header
+    ''' (row -1) picks no student. Both handlers act on DataGridView1.CurrentRow.
     ''' </summary>
     Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+        If e.RowIndex < 0 Then Exit Sub
         Button2.Enabled = True
         Button1.Enabled = True
     End Sub
