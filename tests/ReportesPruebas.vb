@@ -137,7 +137,7 @@ Public Class ReportesPruebas
                     Dim f17 = Elegir(Function(f) f.RadioButton2)
                     Clic(f17.Label3)
                     f17.ListBox1.SelectedIndex = 0
-                    Assert.NotEmpty(Impresos("res_est_f4"))
+                    Assert.Single(Impresos("res_est_f4"))
                     For Each trabajo In Impresos("res_est_f4")
                         Assert.Contains("alumnos - 3 registro(s)", trabajo)
                         Assert.DoesNotContain("ELENA MORA", trabajo)

@@ -285,6 +285,7 @@ Public Class Form16
         tipo_rep = "Esc_spc"
         ExportToPDF(cryRpt, datos(0) & "." & regresa_turno & ".Reporte_" & tipo_rep & "F" & datos(8) & "." & datos(5) & "°.pdf")
         ProgressBar1.Value = ProgressBar1.Value + 20
+        cryRpt.Close()
 
         ProgressBar1.Visible = False
         Label5.Visible = False

@@ -641,8 +641,6 @@ Public Class Form17
                         ProgressBar1.Value = ProgressBar1.Value + 50
                         ProgressBar1.Value = 100
 
-                        myReportDocument.PrintToPrinter(1, False, 0, 0)
-
                         Label5.Visible = False
                         ProgressBar1.Visible = False
                         MsgBox("¡ SE HA IMPRESO EL REPORTE !", vbInformation, "INFORMACIÓN PARA EL USUARIO")
@@ -769,6 +767,7 @@ Public Class Form17
                 End Select
 
         End Select
+        myReportDocument.Close()
     End Sub
 
 

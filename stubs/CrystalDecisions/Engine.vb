@@ -71,6 +71,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Informe.EscribePdf(Informe.NombreTrabajo(carpeta, NombreReporte), NombreReporte, Renderiza())
         End Sub
 
+        ''' <summary>Releases the loaded report: its tables and formula, until the next Load.</summary>
+        Public Sub Close()
+            _ruta = Nothing
+            _formula = ""
+            _database = Nothing
+        End Sub
+
         ' ---- used by the viewer and by Export/PrintToPrinter -------------------------------
 
         Friend ReadOnly Property NombreReporte As String
