@@ -72,6 +72,7 @@ Public Class UsbPruebas
                                              Clic(F.Form22.Button2)
                                              Directory.CreateDirectory(Unidades(0))
                                              Exportadas(Unidades(1), 1, 10)
+                                             Directory.CreateDirectory(Unidades(1) & "SiCRER_PC_viejo")
                                              Clic(F.Form22.Button2)
                                          End Sub
                     Clic(F.Form4.Button6)

@@ -239,8 +239,8 @@ Public Class Form22
     End Sub
     ''' <summary>
     ''' Picks the next folder number on the drive. Every folder whose path contains "SiCRER_PC"
-    ''' counts. The digits after "SiCRER_PC" are read as its number. Example: SiCRER_PC1 and
-    ''' SiCRER_PC10 give "11".
+    ''' counts. The digits after "SiCRER_PC" are read as its number (none gives 0). Example:
+    ''' SiCRER_PC1, SiCRER_PC10 and SiCRER_PC_old give "11".
     ''' </summary>
     Function verificar_numeral(ByVal dispositivo As String) As String
         Dim resp As String
@@ -251,9 +251,9 @@ Public Class Form22
         For Each r In System.IO.Directory.EnumerateDirectories(dispositivo)
             If InStr(r.ToString, "SiCRER_PC") >= 1 Then
                 ReDim Preserve nums(co)
-                ' Mid from just after "SiCRER_PC" takes the folder's number. It is
-                ' converted implicitly to Integer when stored in nums.
-                nums(co) = Mid(r.ToString, InStrRev(r.ToString, "SiCRER_PC") + 9)
+                ' Mid from just after "SiCRER_PC" takes the folder's number, which Val reads up
+                ' to the first character that is not a digit.
+                nums(co) = Val(Mid(r.ToString, InStrRev(r.ToString, "SiCRER_PC") + 9))
                 co = co + 1
             End If
         Next
@@ -286,6 +286,7 @@ Public Class Form22
                 .PictureBox18.Visible = True
                 .PictureBox26.Visible = True
                 .PictureBox22.Visible = True
+                rh.Close()
                 rh = Nothing
                 .PictureBox29.Visible = False
                 .Label6.Visible = False

@@ -187,9 +187,8 @@ Public Class Form25
             Case 1 'selecionó la misma unidad
                 x = 0
 
-                ' The repeat uses the first listed device, dispositivos(0), not the entry picked
-                ' in the list.
-                separa = Split(dispositivos(0), "\")
+                ' The repeat uses the device picked in the list, as the first export did.
+                separa = Split(Me.ListBox1.Text, "\")
                 r_dispositivo = separa(0) & "\"
 
                 dir_previo = r_dispositivo & "SiCRER_PC" & verificar_numeral(r_dispositivo) & "\"
@@ -217,8 +216,9 @@ Public Class Form25
 
     ''' <summary>
     ''' Returns the next free folder number on the drive as text. Folders are full paths from
-    ''' EnumerateDirectories, and the digits after "SiCRER_PC" are taken as the number. Example: with
-    ''' "E:\SiCRER_PC1" and "E:\SiCRER_PC10" present, it returns "11".
+    ''' EnumerateDirectories, and the digits after "SiCRER_PC" are taken as the number (none gives
+    ''' 0). Example: with "E:\SiCRER_PC1", "E:\SiCRER_PC10" and "E:\SiCRER_PC_old" present, it
+    ''' returns "11".
     ''' </summary>
     Function verificar_numeral(ByVal dispositivo As String) As String
         Dim pvx As Integer
@@ -235,7 +235,7 @@ Public Class Form25
             ' counts.
             If InStr(e.ToString, "SiCRER_PC") >= 1 Then
                 ReDim Preserve numerales(pvx)
-                numerales(pvx) = Mid(e.ToString, InStrRev(e.ToString, "SiCRER_PC") + 9)
+                numerales(pvx) = Val(Mid(e.ToString, InStrRev(e.ToString, "SiCRER_PC") + 9))
                 pvx = pvx + 1
             End If
         Next

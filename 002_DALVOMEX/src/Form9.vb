@@ -91,7 +91,8 @@ Public Class Form9
         ' this point.
         For x = LBound(carpetasimportacion) To UBound(carpetasimportacion)
             ' Each pass overwrites ruta's BDT.mdb with the next folder's database, which dbz then
-            ' reads.
+            ' reads; the previous pass's connection to it is closed first.
+            If dbz IsNot Nothing Then dbz.Close()
             IO.File.Copy(carpetasimportacion(x) & "\bd24.25.1.mdb", ruta & "BDT.mdb", True)
             dbt = Nothing
             dbt = New ADODB.Connection
@@ -132,10 +133,10 @@ Public Class Form9
 
         rz = Nothing
         rz = New ADODB.Recordset
-        ' BDT.mdb holds only the last folder copied, so this check sees only that folder's rows
-        ' for the current grade.
+        ' BDT.mdb holds only the last folder copied, so the check reads the local database, which
+        ' now holds the rows of every folder, for the current grade.
         rz.Open("Select * From alumnos where cct = '" & TextoSql(datos(0)) & "' and turno = '" & TextoSql(datos(6)) & "' and grado = '" & _
-                       TextoSql(datos(5)) & "'", dbz, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                       TextoSql(datos(5)) & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rz.RecordCount = 0 Then
             singrado = True
         Else
@@ -148,8 +149,8 @@ Public Class Form9
         dbz = Nothing
 
         If singrado = False Then
-            ' The refresh of the main screen runs from the timer only when the imported data has
-            ' rows for the current grade.
+            ' The refresh of the main screen runs from the timer only when the current grade has
+            ' rows once the data is imported.
             Timer1.Enabled = True
         ElseIf singrado = entra Then
 
@@ -230,6 +231,7 @@ Public Class Form9
                 .PictureBox18.Visible = True
                 .PictureBox26.Visible = True
                 .PictureBox22.Visible = True
+                rh.Close()
                 rh = Nothing
                 Form4.PictureBox29.Visible = False
                 Form4.Label6.Visible = False
