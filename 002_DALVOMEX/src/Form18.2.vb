@@ -1342,6 +1342,8 @@ Partial Public Class Form18
         objlibrolibro.Save()
         objlibrolibro.Close()
 
+        ' The hidden Excel is quit, so no Excel process stays running after the export.
+        objappExcel.Quit()
         objappExcel = Nothing
         objlibrolibro = Nothing
 

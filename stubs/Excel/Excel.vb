@@ -27,6 +27,10 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public Property DisplayAlerts As Boolean = True Implements _Application.DisplayAlerts
+
+        ''' <summary>No Excel process stands behind this class, so quitting leaves nothing running.</summary>
+        Public Sub Quit() Implements _Application.Quit
+        End Sub
     End Class
 
     Public Class WorkbooksClass

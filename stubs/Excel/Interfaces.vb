@@ -11,6 +11,7 @@ Namespace Microsoft.Office.Interop.Excel
         ReadOnly Property Workbooks As Workbooks
         ''' <summary>False: SaveAs replaces an existing file without asking.</summary>
         Property DisplayAlerts As Boolean
+        Sub Quit()
     End Interface
 
     Public Interface Workbooks
