@@ -489,6 +489,8 @@ siguiente:
                     rsxl.Close()
                 End If
             Next
+            dbxl.Close()
+            dbxl = Nothing
 
             Me.Close()
             Form7.Close()
@@ -521,7 +523,9 @@ siguiente:
                     Next
                 Case -2147467259
                     MsgBox(" ¡ LA HOJA EN EXCEL DEBE IDENTIFICARSE CON EL NOMBRE [Hoja1] !" + vbNewLine + "- VERIFIQUE SU HOJA DE EXCEL", MsgBoxStyle.Critical, "INFORMACIÓN PARA EL USUARIO")
-                    dbxl.Close()
+                    ' The same code comes when the workbook itself could not be opened (missing or
+                    ' locked), and ADO refuses to close a connection that never opened.
+                    If dbxl.State = ADODB.ObjectStateEnum.adStateOpen Then dbxl.Close()
                     dbxl = Nothing
                 Case -2147217904
                     MsgBox(" ¡ EL FORMATO DE LA HOJA EN EXCEL NO CUENTA CON LA ESTRUCTURA ADECUADA O BIEN EL CONTENIDO DE LA INFORMACIÓN ES INCORRECTO !" + vbNewLine + "- VERIFIQUE SU HOJA DE EXCEL", MsgBoxStyle.Critical, "INFORMACIÓN PARA EL USUARIO")
@@ -539,7 +543,7 @@ siguiente:
                     dbxl = Nothing
                 Case Else
                     MsgBox(Err.Description & vbNewLine & "- " & Err.Number, MsgBoxStyle.Critical, "INFORMACIÓN PARA EL USUARIO")
-                    dbxl.Close()
+                    If dbxl.State = ADODB.ObjectStateEnum.adStateOpen Then dbxl.Close()
                     dbxl = Nothing
             End Select
             Err.Clear()

@@ -56,6 +56,13 @@ Namespace ADODB
             Run(CommandText, Nothing)
         End Sub
 
+        ' Open only once Open has succeeded, and until Close.
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Sqlite Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
+
         Public Sub Close()
             If Sqlite IsNot Nothing Then
                 Sqlite.Dispose()

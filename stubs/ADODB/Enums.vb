@@ -26,4 +26,9 @@ Namespace ADODB
         adCmdText = 1
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
 End Namespace
