@@ -129,6 +129,7 @@ Partial Public Class Form14
             'termina la consulta.
             ComboBox2.Items.Clear()
             'carga nombre lista
+            rs.Close()
             rs = Nothing
             rs = New ADODB.Recordset
             rs.Open("Select distinct(NLISTA) From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' order by NLISTA asc", db, 3, 3)

@@ -76,6 +76,8 @@ Public Class Form2
                     ' The combo is a DropDownList, so only text that matches one of the five items
                     ' takes effect.
                     ComboBox1.Text = rt.Fields("TURNO").Value
+                    rt.Close()
+                    rt = Nothing
                 Case Is > 1
                     rt.Close()
                     rt = Nothing
@@ -203,6 +205,7 @@ Public Class Form2
                 u2 = rs.RecordCount
 
                 If u2 = 0 Then
+                    rs.Close()
                     TextBox1.Focus()
                 Else
                     PictureBox1.Visible = True
@@ -221,6 +224,7 @@ Public Class Form2
 
                     rs.MoveFirst()
                     ComboBox1.Text = rs.Fields("TURNO").Value
+                    rs.Close()
 
                     TextBox2.Focus()
 
@@ -243,6 +247,8 @@ Public Class Form2
                 ComboBox1.Items.Add("CONTINUO")
 
                 ComboBox1.Items.Add("DISCONTINUO")
+                ' Closed before the focus moves: TextBox1's LostFocus reuses rs.
+                rs.Close()
 
                 ComboBox1.Focus()
 
