@@ -149,6 +149,21 @@ Public Class ReportesPruebas
                 End Sub)
     End Sub
 
+    ''' <summary>
+    ''' With no students the covers lie over both report buttons; the keyboard still reaches them.
+    ''' </summary>
+    <Fact>
+    Public Sub TodosYElegir_SinAlumnos_AvisanYVuelvenAlMenu()
+        Ejecuta(Sub()
+                    AlMenu(Cct, "VESPERTINO", "PRIMARIA", "4")
+                    F.Form4.Button4.PerformClick()
+                    F.Form4.Button5.PerformClick()
+                    Assert.Equal(2, Mensajes.Count)
+                    Assert.All(Mensajes, Sub(m) Assert.Equal("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", m))
+                    Assert.True(F.Form4.Visible)
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub Elegir_VistaPrevia_MuestraElReporteElegido_OtraAreaTambien()
         Ejecuta(Sub()

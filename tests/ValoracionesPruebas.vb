@@ -136,15 +136,18 @@ Public Class ValoracionesPruebas
     End Sub
 
     ''' <summary>
-    ''' With no students the cover PictureBox18 lies over the capture button; the keyboard (Tab,
-    ''' Space) still reaches it.
+    ''' With no students the cover PictureBox18 lies over the capture and review buttons; the
+    ''' keyboard (Tab, Space) still reaches them.
     ''' </summary>
     <Fact>
-    Public Sub Capturar_SinAlumnos_AvisaYVuelveAlMenu()
+    Public Sub CapturarYRevisar_SinAlumnos_AvisanYVuelvenAlMenu()
         Ejecuta(Sub()
                     AlMenu("09DPR0001A", "MATUTINO", "PRIMARIA", "4")
                     F.Form4.Button2.PerformClick()
-                    Assert.Equal({"¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !"}, Mensajes)
+                    Assert.True(F.Form4.Visible)
+                    F.Form4.Button3.PerformClick()
+                    Assert.Equal(2, Mensajes.Count)
+                    Assert.All(Mensajes, Sub(m) Assert.Equal("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", m))
                     Assert.True(F.Form4.Visible)
                 End Sub)
     End Sub
@@ -193,21 +196,6 @@ Public Class ValoracionesPruebas
                     Assert.Equal(esperado(ana).Split(" "c)(0), String.Concat(g.Rows(0).Cells.Cast(Of DataGridViewCell).Skip(6).Select(Function(c) c.Value)))
                     Assert.Equal("Black,Black", Colores())
                     Assert.Equal("Registros: 2", F.Form15.Label4.Text)
-                End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' With no students the review opens empty, its buttons off (the keyboard reaches the button
-    ''' under the cover, as for the capture).
-    ''' </summary>
-    <Fact>
-    Public Sub Revisar_SinAlumnos_AbreVacio()
-        Ejecuta(Sub()
-                    AlMenu("09DPR0001A", "MATUTINO", "PRIMARIA", "4")
-                    F.Form4.Button3.PerformClick()
-                    Assert.True(F.Form15.Visible)
-                    Assert.Equal(0, F.Form15.ComboBox1.Items.Count)
-                    Assert.False(F.Form15.Button1.Enabled OrElse F.Form15.Button2.Enabled)
                 End Sub)
     End Sub
 

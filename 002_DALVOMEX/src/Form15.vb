@@ -91,24 +91,27 @@ Public Class Form15
         ' Distinct groups for this cct, grade and turno, sorted ascending, so the list holds each
         ' group once.
         rs.Open(ComandoAlumnos("Select distinct(grupo) From alumnos Where cct = ? and Grado = ? and turno = ? order by grupo asc", datos(0), datos(5), datos(6)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        ' With no group for this cct, grade and turno the list and the grid stay empty, and there
-        ' is no student to edit or delete.
+        ' With no group for this cct, grade and turno there is nothing to review: as the capture
+        ' does, the form closes and the menu that hid itself to open it shows again.
         If rs.RecordCount = 0 Then
-            Button2.Enabled = False
-            Button1.Enabled = False
-        Else
-            rs.MoveFirst()
-            While Not rs.EOF
-                ' Items.Add does not change the selection, so no reload runs while the list is filled.
-                ComboBox1.Items.Add(rs.Fields("grupo").Value)
-                rs.MoveNext()
-            End While
-            rs.MoveFirst()
-            ' With DropDownList style, setting Text to an item's text selects that item and raises
-            ' SelectedIndexChanged. That is what fills the grid the first time, through actualiza and
-            ' DUPLICADOS. The first group in ascending order is the one shown.
-            ComboBox1.Text = rs.Fields("grupo").Value
+            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+            rs.Close()
+            rs = Nothing
+            Me.Close()
+            Form4.Show()
+            Exit Sub
         End If
+        rs.MoveFirst()
+        While Not rs.EOF
+            ' Items.Add does not change the selection, so no reload runs while the list is filled.
+            ComboBox1.Items.Add(rs.Fields("grupo").Value)
+            rs.MoveNext()
+        End While
+        rs.MoveFirst()
+        ' With DropDownList style, setting Text to an item's text selects that item and raises
+        ' SelectedIndexChanged. That is what fills the grid the first time, through actualiza and
+        ' DUPLICADOS. The first group in ascending order is the one shown.
+        ComboBox1.Text = rs.Fields("grupo").Value
         rs.Close()
         rs = Nothing
     End Sub

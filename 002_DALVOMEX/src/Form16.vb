@@ -56,8 +56,15 @@ Public Class Form16
         rt = Nothing
         rt = New ADODB.Recordset
         rt.Open("Select distinct(grupo) From alumnos Where cct = '" & Comillas(datos(0)) & "' and nivel = '" & Comillas(datos(7)) & "' and grado = '" & Comillas(datos(5)) & "' and turno = '" & Comillas(datos(6)) & "' order by grupo asc", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        ' At least one group must exist. On an empty recordset MoveFirst raises an error before
-        ' Cgrupos is filled.
+        ' With no group there is nothing to report: as the capture does, the form closes with the
+        ' message. Otherwise MoveFirst finds the first group.
+        If rt.RecordCount = 0 Then
+            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+            rt.Close()
+            rt = Nothing
+            Me.Close()
+            Exit Sub
+        End If
         rt.MoveFirst()
         t = 0
         Do While Not rt.EOF

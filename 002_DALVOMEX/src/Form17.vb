@@ -80,8 +80,16 @@ Public Class Form17
         rt = Nothing
         rt = New ADODB.Recordset
         AbrirConsulta(rt, "Select distinct(grupo) From alumnos Where cct = ? and grado = ? and turno = ? order by grupo asc", datos(0), datos(5), datos(6))
-        ' MoveFirst raises an error when no row matches, so at least one group must exist for this
-        ' grade and shift. MoveLast makes every row fetched before RecordCount is read.
+        ' With no group for this grade and shift there is nothing to report: as the capture does,
+        ' the form closes with the message (FormClosing shows the menu again). MoveLast makes
+        ' every row fetched before RecordCount is read.
+        If rt.RecordCount = 0 Then
+            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+            rt.Close()
+            rt = Nothing
+            Me.Close()
+            Exit Sub
+        End If
         rt.MoveFirst()
         rt.MoveLast()
         Dim t As Integer
