@@ -6,8 +6,8 @@ set -e
 cd "$(dirname "$0")"
 datos="$(realpath -m "${1:-$HOME/SiCRER.24_25.SEPT}")/"
 usb="${2:-${datos}USB/}"
-dotnet build 001_My/src/App.vbproj -nologo -v q
-bin=001_My/src/bin/Debug/net48
+dotnet build App/App.vbproj -nologo -v q
+bin=App/bin/Debug/net48
 mkdir -p "${datos}REPORTES" "${datos}IMPRESORA"
 [ -f "${datos}bd24.25.1.mdb" ] || sqlite3 "${datos}bd24.25.1.mdb" < 002_DALVOMEX/src/schema.sql
 sed -i -e "s#key=\"CarpetaDatos\" value=\"[^\"]*\"#key=\"CarpetaDatos\" value=\"${datos}\"#" \
