@@ -9,7 +9,7 @@ usb="${2:-${datos}USB/}"
 dotnet build App/App.vbproj -nologo -v q
 bin=App/bin/Debug/net48
 mkdir -p "${datos}REPORTES" "${datos}IMPRESORA"
-[ -f "${datos}bd24.25.1.mdb" ] || sqlite3 "${datos}bd24.25.1.mdb" < 002_DALVOMEX/src/schema.sql
+[ -f "${datos}bd24.25.1.mdb" ] || sqlite3 "${datos}bd24.25.1.mdb" < DALVOMEX/schema.sql
 sed -i -e "s#key=\"CarpetaDatos\" value=\"[^\"]*\"#key=\"CarpetaDatos\" value=\"${datos}\"#" \
        -e "s#key=\"CarpetaImpresora\" value=\"[^\"]*\"#key=\"CarpetaImpresora\" value=\"${datos}IMPRESORA/\"#" \
        -e "s#key=\"UnidadesUSB\" value=\"[^\"]*\"#key=\"UnidadesUSB\" value=\"${usb}\"#" "$bin/App.exe.config"

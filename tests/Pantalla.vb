@@ -75,10 +75,10 @@ Module Pantalla
 
     Private Function Esquema() As String
         Dim d As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(d, "002_DALVOMEX/src/schema.sql"))
+        Do Until File.Exists(Path.Combine(d, "DALVOMEX/schema.sql"))
             d = Path.GetDirectoryName(d.TrimEnd("/"c))
         Loop
-        Return Path.Combine(d, "002_DALVOMEX/src/schema.sql")
+        Return Path.Combine(d, "DALVOMEX/schema.sql")
     End Function
 
     Private Sub Limpia()
