@@ -3,7 +3,7 @@
 -- the code uses. Text columns compare without regard to case, as Jet does (COLLATE NOCASE).
 -- Create a database: sqlite3 bd24.25.1.mdb < schema.sql
 
--- One row per student. The code reads columns by position (Form18.2: 0-11 and 59-62; Form9 copies
+-- One row per student. The code reads columns by position (EXPORTA_EXCEL: 0-11 and 59-62; Form9 copies
 -- 0-62), so the order is fixed: 12 key columns, the 46 item ratings (one character: "X" = not
 -- rated yet, "0".."3" = rating), one column the code never names, and the four area results
 -- (AD / EPD / RA / SE; NULL = not captured yet). ALUMNO and MATRICULA have the sizes of Form13's
@@ -131,12 +131,12 @@ CREATE TABLE Matriculas (
 );
 
 -- The items of each level and grade. The capture screen (Form14) takes them ordered by REACTIVO,
--- and item i is the i-th rating column of the grade's layout in Form14.4, so REACTIVO is that
--- column's name (the layouts are in name order). CF_DESC is the item's area as Form14.8 groups
+-- and item i is the i-th rating column of the grade's layout in Form14's save, so REACTIVO is that
+-- column's name (the layouts are in name order). CF_DESC is the item's area as Obtiene_Nivel groups
 -- the items: LEN = LENGUAJES, SPC = SABERES Y PENSAMIENTO CIENTÍFICO, ENS = ÉTICA, NATURALEZA
 -- Y SOCIEDADES, HYC = DE LO HUMANO Y LO COMUNITARIO. DESCRIPCION and VALORACION are placeholders.
 -- PESO is a placeholder weight: the smallest whole number with which an area whose items are all
--- rated 3 passes Form14.8's AD threshold (a weighted sum above 16).
+-- rated 3 passes Obtiene_Nivel's AD threshold (a weighted sum above 16).
 CREATE TABLE Reactivos (
     Nivel TEXT COLLATE NOCASE,
     grado TEXT COLLATE NOCASE,

@@ -2,7 +2,7 @@
 ' behind the interfaces of Interfaces.vb. ApplicationClass carries ProgId "Excel.Application", so
 ' CreateObject("Excel.Application") finds it once this assembly is loaded. Workbooks are kept in
 ' memory; SaveAs writes one with ClosedXML: each sheet under the name the code gave it, each cell
-' as text (Form18.2 sets the whole sheet to "@" before writing any), autofitted columns widened
+' as text (EXPORTA_EXCEL sets the whole sheet to "@" before writing any), autofitted columns widened
 ' to their longest text.
 
 Imports System.Globalization

@@ -1,8 +1,8 @@
 ' Stand-in for the Microsoft.Office.Interop.Excel interop assembly: the interfaces that
-' Form18.2.vb (EXPORTA_EXCEL) uses, with only the members it calls. The objects behind them are in
-' Excel.vb: an application class with ProgId "Excel.Application" (found by
+' Form18.Exporta_Excel.vb (EXPORTA_EXCEL) uses, with only the members it calls. The objects
+' behind them are in Excel.vb: an application class with ProgId "Excel.Application" (found by
 ' CreateObject("Excel.Application")) whose workbooks SaveAs writes as real .xlsx content.
-' Form18.2 runs with Option Strict Off: the objects that Range's default property and Sheets
+' EXPORTA_EXCEL runs with Option Strict Off: the objects that Range's default property and Sheets
 ' return are used late bound (.Select(), .entirecolumn.autofit).
 
 Namespace Microsoft.Office.Interop.Excel
