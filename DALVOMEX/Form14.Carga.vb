@@ -48,7 +48,7 @@ Partial Public Class Form14
         rz = New ADODB.Recordset
         ' Single quotes are doubled so a value containing an apostrophe stays inside its SQL
         ' string literal. The same is done in every query below.
-        rz.Open("Select count(*) as conteo From Reactivos Where Nivel = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "'", db, 3, 3)
+        rz.Open("Select count(*) as conteo From Reactivos Where Nivel = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rz.MoveFirst()
         ' The count is turned into the highest array index. For example, 20 items give tr = 19,
         ' arrays indexed 0 to 19, and the label shows "1 DE 20". A count of zero gives tr = -1 and
@@ -68,7 +68,7 @@ Partial Public Class Form14
         ip = 0
         rz = Nothing
         rz = New ADODB.Recordset
-        rz.Open("Select * From Reactivos Where Nivel = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' order by REACTIVO asc", db, 3, 3)
+        rz.Open("Select * From Reactivos Where Nivel = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' order by REACTIVO asc", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' MoveFirst assumes at least one item row exists for this level and grade.
         rz.MoveFirst()
         ' Moving to the last row makes sure RecordCount reflects all rows before it sizes the
@@ -103,7 +103,7 @@ Partial Public Class Form14
         If entrada <> 2 Then
             rs = Nothing
             rs = New ADODB.Recordset
-            rs.Open("Select distinct(grupo) From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "'and NIVEL = '" & Replace(datos(7), "'", "''") & "' And grado = '" & Replace(datos(5), "'", "''") & "' order by grupo asc", db, 3, 3)
+            rs.Open("Select distinct(grupo) From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "'and NIVEL = '" & Replace(datos(7), "'", "''") & "' And grado = '" & Replace(datos(5), "'", "''") & "' order by grupo asc", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim reg As Integer
             reg = rs.RecordCount
             ' With no students, the form closes before any item is generated, and the menu that
@@ -132,7 +132,7 @@ Partial Public Class Form14
             rs.Close()
             rs = Nothing
             rs = New ADODB.Recordset
-            rs.Open("Select distinct(NLISTA) From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' order by NLISTA asc", db, 3, 3)
+            rs.Open("Select distinct(NLISTA) From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' order by NLISTA asc", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             Dim regag As Integer
             regag = rs.RecordCount

@@ -33,9 +33,9 @@ Partial Public Class Form14
         rs = Nothing
         rs = New ADODB.Recordset
         ' The student row is found by school, shift, level, grade, group and list number. NLISTA
-        ' is passed through Val, so it goes into the SQL as a number without quotes. Cursor type 3
-        ' and lock type 3 are static and optimistic, which makes the row editable until Update.
-        rs.Open("Select * From Alumnos Where cct = '" & Sql_Texto(datos(0)) & "' and turno = '" & Sql_Texto(datos(6)) & "' and NIVEL = '" & Sql_Texto(datos(7)) & "' and grado = '" & Sql_Texto(datos(5)) & "' and grupo = '" & Sql_Texto(ComboBox1.Text) & "' and NLISTA = " & Val(ComboBox2.Text), db, 3, 3)
+        ' is passed through Val, so it goes into the SQL as a number without quotes. The static
+        ' cursor and optimistic lock keep the row editable until Update.
+        rs.Open("Select * From Alumnos Where cct = '" & Sql_Texto(datos(0)) & "' and turno = '" & Sql_Texto(datos(6)) & "' and NIVEL = '" & Sql_Texto(datos(7)) & "' and grado = '" & Sql_Texto(datos(5)) & "' and grupo = '" & Sql_Texto(ComboBox1.Text) & "' and NLISTA = " & Val(ComboBox2.Text), db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rs.MoveFirst()
 
         ' Each level/grade branch maps reactivo(i) to a column in the order of the Reactivos rows
@@ -191,7 +191,7 @@ Partial Public Class Form14
         ' This advances to the next student in ascending NLISTA order within the same school,
         ' shift, level, grade and group. For list numbers 1, 2 and 5, saving student 2 selects 5.
         ' Saving student 5 leaves 5 selected.
-        rx.Open("Select NLISTA from Alumnos Where cct = '" & Sql_Texto(datos(0)) & "' and turno = '" & Sql_Texto(datos(6)) & "' and NIVEL = '" & Sql_Texto(datos(7)) & "' and grado = '" & Sql_Texto(datos(5)) & "' and grupo = '" & Sql_Texto(ComboBox1.Text) & "' order by NLISTA ASC", db, 3, 3)
+        rx.Open("Select NLISTA from Alumnos Where cct = '" & Sql_Texto(datos(0)) & "' and turno = '" & Sql_Texto(datos(6)) & "' and NIVEL = '" & Sql_Texto(datos(7)) & "' and grado = '" & Sql_Texto(datos(5)) & "' and grupo = '" & Sql_Texto(ComboBox1.Text) & "' order by NLISTA ASC", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rx.MoveFirst()
         ' The code moves to the last row before reading RecordCount. cg is then compared with that
         ' count to detect that the saved student is the last one.
@@ -290,7 +290,7 @@ Partial Public Class Form14
 
         rz = Nothing
         rz = New ADODB.Recordset
-        rz.Open("Select * From Reactivos Where Nivel = '" & Sql_Texto(datos(7)) & "' and grado = '" & Sql_Texto(datos(5)) & "' order by REACTIVO asc", db, 3, 3)
+        rz.Open("Select * From Reactivos Where Nivel = '" & Sql_Texto(datos(7)) & "' and grado = '" & Sql_Texto(datos(5)) & "' order by REACTIVO asc", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' Move(r) counts from the first row, so r is the zero-based position in REACTIVO order. It
         ' must be less than the number of rows for this level and grade.
         rz.Move(r)

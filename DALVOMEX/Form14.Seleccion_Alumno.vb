@@ -8,9 +8,9 @@ Partial Public Class Form14
         rt = Nothing
         rt = New ADODB.Recordset
         ' Values are quoted with doubled apostrophes, but NLISTA goes in unquoted through Val, so
-        ' non-numeric text becomes 0. CursorType 3 is a static cursor, which is what lets
+        ' non-numeric text becomes 0. The static cursor is what lets
         ' RecordCount below return the real row count.
-        rt.Open("Select * From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' and NLISTA = " & Val(ComboBox2.Text), db, 3, 3)
+        rt.Open("Select * From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' and NLISTA = " & Val(ComboBox2.Text), db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim rw As Integer
         Dim i As Integer
         Dim clav As Color
@@ -206,7 +206,7 @@ Partial Public Class Form14
         rx = New ADODB.Recordset
         ' Ascending order makes the first row the lowest list number, which is then shown and
         ' selected below.
-        rx.Open("Select * From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' order by NLISTA ASC", db, 3, 3)
+        rx.Open("Select * From Alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and NIVEL = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(ComboBox1.Text, "'", "''") & "' order by NLISTA ASC", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim rw As Integer
         rw = rx.RecordCount
         If rw <> 0 Then

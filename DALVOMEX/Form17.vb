@@ -33,9 +33,9 @@ Public Class Form17
             ' text parameter, which an empty value would otherwise produce.
             cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(texto)), texto))
         Next
-        ' A static cursor (3) with optimistic locking (3). The static cursor is what makes
+        ' A static cursor with optimistic locking. The static cursor is what makes
         ' RecordCount return the real row count.
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
 
     Private Sub Form17_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -994,7 +994,7 @@ Public Class Form17
         db.Execute("Delete * From Graficas")
         rx = Nothing
         rx = New ADODB.Recordset
-        rx.Open("Select * From Graficas", db, 3, 3)
+        rx.Open("Select * From Graficas", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' Writes one row per group and field, four fields each. For example, 3 groups give 12
         ' rows, in the field order LEN, SPC, ENS, HYC.
         For i = 0 To UBound(Cgrupos)
@@ -1024,7 +1024,7 @@ Public Class Form17
         db.Execute("Delete * From Graficas2")
         rx = Nothing
         rx = New ADODB.Recordset
-        rx.Open("Select * From Graficas2", db, 3, 3)
+        rx.Open("Select * From Graficas2", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         torden = 0
         For i = 0 To UBound(Cgrupos)
             ' ORDEN numbers the groups from 1 in the order returned by the query. The GLOBAL rows

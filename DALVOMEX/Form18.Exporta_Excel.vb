@@ -95,10 +95,9 @@ Partial Public Class Form18
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
                     ' Single quotes in the school key, grade and shift are doubled, so each value
-                    ' stays inside its SQL string literal. Cursor type 3 and lock type 3 are
-                    ' adOpenStatic and adLockOptimistic; a static cursor keeps the row set fixed
-                    ' while it is read.
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    ' stays inside its SQL string literal. A static cursor keeps
+                    ' the row set fixed while it is read.
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     ' If no student matches, the recordset is empty and ADO raises an error on
                     ' MoveFirst, so the loop below only runs with at least one row.
                     rs.MoveFirst()
@@ -195,7 +194,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -274,7 +273,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -364,7 +363,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -472,7 +471,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -577,7 +576,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -681,7 +680,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                     ' Same empty-result rule as the other grades: MoveFirst needs at least one
                     ' matching student.
@@ -790,7 +789,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -886,7 +885,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2
@@ -981,7 +980,7 @@ Partial Public Class Form18
                     dbt = New Connection
                     dbt.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & "bd24.25.1.mdb;Jet OLEDB:Database Password=<password>;")
                     rs = New Recordset
-                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, 3, 3)
+                    rs.Open("Select * From alumnos Where cct = '" & Replace(Form4.Label3.Text, "'", "''") & "' and grado = '" & Replace(Grado, "'", "''") & "' and turno = '" & Replace(Form4.Label4.Text, "'", "''") & "'", dbt, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rs.MoveFirst()
 
                     i = 2

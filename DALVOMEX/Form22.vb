@@ -89,8 +89,8 @@ Public Class Form22
                     Dim c3pr As Integer
                     cg = New ADODB.Recordset
                     ' A Count(*) query returns one row even when nothing matches, with conteo = 0.
-                    ' Cursor type 3 (static) gives a usable RecordCount.
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PREESCOLAR'", db, 3, 3)
+                    ' The static cursor gives a usable RecordCount.
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PREESCOLAR'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c3pr = cg.RecordCount
                     If c3pr = 0 Then
                         cnt.ct3prees = 0
@@ -101,7 +101,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c1pr As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'PRIMARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c1pr = cg.RecordCount
                     If c1pr = 0 Then
                         cnt.ct1prim = 0
@@ -112,7 +112,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c2pr As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'PRIMARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c2pr = cg.RecordCount
                     If c2pr = 0 Then
                         cnt.ct2prim = 0
@@ -123,7 +123,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c3pri As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PRIMARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c3pri = cg.RecordCount
                     If c3pri = 0 Then
                         cnt.ct3prim = 0
@@ -134,7 +134,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c4pr As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '4' and NIVEL = 'PRIMARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '4' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c4pr = cg.RecordCount
                     If c4pr = 0 Then
                         cnt.ct4prim = 0
@@ -145,7 +145,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c5pr As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '5' and NIVEL = 'PRIMARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '5' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c5pr = cg.RecordCount
                     If c5pr = 0 Then
                         cnt.ct5prim = 0
@@ -156,7 +156,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c6pr As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '6' and NIVEL = 'PRIMARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '6' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c6pr = cg.RecordCount
                     If c6pr = 0 Then
                         cnt.ct6prim = 0
@@ -167,7 +167,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c1se As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'SECUNDARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'SECUNDARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c1se = cg.RecordCount
                     If c1se = 0 Then
                         cnt.ct1sec = 0
@@ -178,7 +178,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c2Se As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'SECUNDARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'SECUNDARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c2Se = cg.RecordCount
                     If c2Se = 0 Then
                         cnt.ct2sec = 0
@@ -189,7 +189,7 @@ Public Class Form22
                     cg = Nothing
                     Dim c3SE As Integer
                     cg = New ADODB.Recordset
-                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'SECUNDARIA'", db, 3, 3)
+                    cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'SECUNDARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     c3SE = cg.RecordCount
                     If c3SE = 0 Then
                         cnt.ct3sec = 0
@@ -280,7 +280,7 @@ Public Class Form22
             rh = Nothing
             rh = New ADODB.Recordset
             ' Single quotes are doubled so the values can sit inside the SQL string literals.
-            rh.Open("Select * From alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "'", db, 3, 3)
+            rh.Open("Select * From alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim co As Integer = rh.RecordCount
             If co = 0 Then
                 .PictureBox18.Visible = True

@@ -61,9 +61,9 @@ Public Class Form25
         cnt.ct3sec = 0
 
         cg = New ADODB.RecordsetClass
-        ' Cursor type 3 is static, which is what gives RecordCount a real value. Count(*) returns
+        ' The static cursor is what gives RecordCount a real value. Count(*) returns
         ' one row, so the Else branch is the normal path.
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PREESCOLAR'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PREESCOLAR'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num3prees As Integer = cg.RecordCount
         If num3prees = 0 Then
             cnt.ct3prees = 0
@@ -74,7 +74,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'PRIMARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num1prim As Integer = cg.RecordCount
         If num1prim = 0 Then
             cnt.ct1prim = 0
@@ -85,7 +85,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'PRIMARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num2prim As Integer = cg.RecordCount
         If num2prim = 0 Then
             cnt.ct2prim = 0
@@ -96,7 +96,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PRIMARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num3prim As Integer = cg.RecordCount
         If num3prim = 0 Then
             cnt.ct3prim = 0
@@ -107,7 +107,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '4' and NIVEL = 'PRIMARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '4' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num4prim As Integer = cg.RecordCount
         If num4prim = 0 Then
             cnt.ct4prim = 0
@@ -118,7 +118,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '5' and NIVEL = 'PRIMARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '5' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num5prim As Integer = cg.RecordCount
         If num5prim = 0 Then
             cnt.ct5prim = 0
@@ -129,7 +129,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '6' and NIVEL = 'PRIMARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '6' and NIVEL = 'PRIMARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num6prim As Integer = cg.RecordCount
         If num6prim = 0 Then
             cnt.ct6prim = 0
@@ -140,7 +140,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'SECUNDARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '1' and NIVEL = 'SECUNDARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num1sec As Integer = cg.RecordCount
         If num1sec = 0 Then
             cnt.ct1sec = 0
@@ -151,7 +151,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'SECUNDARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '2' and NIVEL = 'SECUNDARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num2sec As Integer = cg.RecordCount
         If num2sec = 0 Then
             cnt.ct2sec = 0
@@ -162,7 +162,7 @@ Public Class Form25
         cg = Nothing
 
         cg = New ADODB.RecordsetClass
-        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'SECUNDARIA'", db, 3, 3)
+        cg.Open("Select Count(*) as conteo from Alumnos Where Grado = '3' and NIVEL = 'SECUNDARIA'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim num3sec As Integer = cg.RecordCount
         If num3sec = 0 Then
             cnt.ct3sec = 0

@@ -145,9 +145,9 @@ Public Class Form6
         For i As Integer = LBound(gruposele) To UBound(gruposele)
             rt = Nothing
             rt = New ADODB.Recordset
-            ' Cursor type 3 (static) with lock type 3 (optimistic) makes RecordCount a real count
+            ' The static cursor makes RecordCount a real count
             ' that can be tested against zero.
-            rt.Open("Select * From alumnos where CCT = '" & Replace(datos(0), "'", "''") & "' and TURNO = '" & Replace(datos(6), "'", "''") & "' and GRADO = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(gruposele(i), "'", "''") & "'", db, 3, 3)
+            rt.Open("Select * From alumnos where CCT = '" & Replace(datos(0), "'", "''") & "' and TURNO = '" & Replace(datos(6), "'", "''") & "' and GRADO = '" & Replace(datos(5), "'", "''") & "' and grupo = '" & Replace(gruposele(i), "'", "''") & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rt.RecordCount = 0 Then
             Else
                 ' "-" marks a group to skip; the import loop and the rollback both test for it.
@@ -254,7 +254,7 @@ Public Class Form6
                     rsxl = New ADODB.Recordset
                     ' The sheet's GRADO is compared as a number, so datos(5) goes in without
                     ' quotes. In alumnos, GRADO is compared as quoted text.
-                    rsxl.Open("Select * From [Hoja1$] Where CCT = '" & Replace(datos(0), "'", "''") & "' and TURNO = '" & Replace(datos(6), "'", "''") & "' and GRADO = " & datos(5) & " and  Grupo = '" & Replace(gruposele(i), "'", "''") & "'", dbxl, 3, 3)
+                    rsxl.Open("Select * From [Hoja1$] Where CCT = '" & Replace(datos(0), "'", "''") & "' and TURNO = '" & Replace(datos(6), "'", "''") & "' and GRADO = " & datos(5) & " and  Grupo = '" & Replace(gruposele(i), "'", "''") & "'", dbxl, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rsxl.MoveFirst()
                     Do While rsxl.EOF = False
                         ' A sheet row is skipped when NLISTA is null, blank, above 999 by Val (so
@@ -272,7 +272,7 @@ Public Class Form6
                             rs = New Recordset
                             ' Opened only to append one row. Update below saves it before
                             ' verifica_nlista checks the next sheet row.
-                            rs.Open("Select * From alumnos", db, 3, 3)
+                            rs.Open("Select * From alumnos", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             rs.AddNew()
                             With rs
                                 .Fields("entidad").Value = datos(1)
@@ -559,7 +559,7 @@ siguiente:
         rt = Nothing
         rt = New ADODB.Recordset
         ' Static cursor, so RecordCount can be tested against zero.
-        rt.Open("Select * From alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and grupo = '" & Replace(grupos, "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and nlista = " & numlista, db, 3, 3)
+        rt.Open("Select * From alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and grupo = '" & Replace(grupos, "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and nlista = " & numlista, db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rt.RecordCount = 0 Then
             verifica_nlista = False
         Else
@@ -724,7 +724,7 @@ siguiente:
         If Trim(valor) = "" Then Exit Sub
         Dim nr As Integer
         rm = New Recordset
-        rm.Open("Select * From Matriculas where Matricula = '" & Replace(valor, "'", "''") & "'", db, 3, 3)
+        rm.Open("Select * From Matriculas where Matricula = '" & Replace(valor, "'", "''") & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         nr = rm.RecordCount
 
         If nr = 0 Then

@@ -29,7 +29,7 @@ Public Class Form7
             cmd.Parameters.Append(cmd.CreateParameter(, ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(datos(6))), datos(6)))
             cmd.Parameters.Append(cmd.CreateParameter(, ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , CDbl(datos(5))))
             rsxl = New ADODB.Recordset
-            rsxl.Open(cmd, , 3, 3)
+            rsxl.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not rsxl.EOF
                 If Not IsDBNull(rsxl.Fields("Grupo").Value) Then
                     ReDim Preserve gruposele(n)

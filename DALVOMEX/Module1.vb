@@ -137,8 +137,8 @@ Module Module1
         rz = New ADODB.Recordset
         ' Every quote in the datos values is doubled so the value stays inside its SQL literal.
         ' datos(0) is the cct, datos(5) the grado, datos(6) the turno and datos(7) the nivel.
-        rz.Open("Select * From alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and Nivel = '" & Replace(datos(7), "'", "''") & "'", db, 3, 3)
-        ' Cursor type 3 is a static cursor, so RecordCount gives the real row count. A
+        rz.Open("Select * From alumnos Where cct = '" & Replace(datos(0), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and Nivel = '" & Replace(datos(7), "'", "''") & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        ' The static cursor makes RecordCount give the real row count. A
         ' forward-only cursor would report -1 and be treated as "students exist".
         i = rz.RecordCount
         If i = 0 Then
@@ -163,7 +163,7 @@ Module Module1
     ''' </summary>
     Public Function verifica_calif() As Boolean
         rx = New ADODB.Recordset
-        rx.Open("Select * From alumnos where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and nivel = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and PLEN IS NULL", db, 3, 3)
+        rx.Open("Select * From alumnos where cct = '" & Replace(datos(0), "'", "''") & "' and turno = '" & Replace(datos(6), "'", "''") & "' and nivel = '" & Replace(datos(7), "'", "''") & "' and grado = '" & Replace(datos(5), "'", "''") & "' and PLEN IS NULL", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim resultado As Boolean
         Dim i As Integer
         i = rx.RecordCount

@@ -1,5 +1,5 @@
 ' Stand-in for the COM ADODB interop assembly: the ADO enumerations the program names, with
-' ADO's numeric values (callers also pass the plain numbers, e.g. rs.Open(sql, db, 3, 3)).
+' ADO's numeric values.
 Namespace ADODB
 
     Public Enum CursorTypeEnum
