@@ -808,8 +808,8 @@ fsu:
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        ' The enrolment box accepts only digits, backspace (8), space (32) and Enter (13).
-        If Asc(e.KeyChar) = 8 Or Asc(e.KeyChar) = 32 Or Asc(e.KeyChar) = 13 Then
+        ' The enrolment box accepts only digits, backspace, space and Enter.
+        If Asc(e.KeyChar) = Keys.Back Or Asc(e.KeyChar) = Keys.Space Or Asc(e.KeyChar) = Keys.Enter Then
             e.Handled = False
         Else
             Select Case e.KeyChar

@@ -109,7 +109,7 @@ Partial Public Class Form14
             ' With no students, the form closes before any item is generated, and the menu that
             ' hid itself to open it shows again.
             If reg = 0 Then
-                MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+                MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", vbCritical, "INFORMACIÓN PARA EL USUARIO")
                 rs.Close()
                 rs = Nothing
                 Me.Close()
@@ -139,7 +139,7 @@ Partial Public Class Form14
             ' Unlike an empty group list, an empty roll list only warns. The form stays open and
             ' item generation still runs.
             If regag = 0 Then
-                MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO, GRUPO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+                MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO, GRUPO SELECCIONADOS !", vbCritical, "INFORMACIÓN PARA EL USUARIO")
                 rs.Close()
                 rs = Nothing
             Else

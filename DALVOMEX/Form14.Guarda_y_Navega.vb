@@ -22,9 +22,9 @@ Partial Public Class Form14
         rdr = UBound(reactivo, 1)
         For i = 0 To rdr
             If reactivo(i) = "X" Then
-                MsgBox("¡ EXISTE UNA O MÁS CONSIGNAS SIN VALORACIÓN !" & Chr(13) & Chr(10) & _
-                       "PARA CONTINUAR CAPTURE LA VALORACIÓN CORRESPONDIENTE." & Chr(13) & Chr(10) & _
-                       "- SI EL ESTUDIANTE NO REALIZÓ EL EJERCICIO ASIGNE 0" & Chr(13) & Chr(10) & _
+                MsgBox("¡ EXISTE UNA O MÁS CONSIGNAS SIN VALORACIÓN !" & vbCrLf & _
+                       "PARA CONTINUAR CAPTURE LA VALORACIÓN CORRESPONDIENTE." & vbCrLf & _
+                       "- SI EL ESTUDIANTE NO REALIZÓ EL EJERCICIO ASIGNE 0" & vbCrLf & _
                        "  A ESA VALORACIÓN.", vbInformation, "INFORMACIÓN PARA EL USUARIO")
                 Exit Sub
             End If

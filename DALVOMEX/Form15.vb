@@ -94,7 +94,7 @@ Public Class Form15
         ' With no group for this cct, grade and turno there is nothing to review: as the capture
         ' does, the form closes and the menu that hid itself to open it shows again.
         If rs.RecordCount = 0 Then
-            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", vbCritical, "INFORMACIÓN PARA EL USUARIO")
             rs.Close()
             rs = Nothing
             Me.Close()

@@ -59,7 +59,7 @@ Public Class Form16
         ' With no group there is nothing to report: as the capture does, the form closes with the
         ' message. Otherwise MoveFirst finds the first group.
         If rt.RecordCount = 0 Then
-            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", vbCritical, "INFORMACIÓN PARA EL USUARIO")
             rt.Close()
             rt = Nothing
             Me.Close()

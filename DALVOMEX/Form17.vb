@@ -84,7 +84,7 @@ Public Class Form17
         ' the form closes with the message (FormClosing shows the menu again). MoveLast makes
         ' every row fetched before RecordCount is read.
         If rt.RecordCount = 0 Then
-            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", 16, "INFORMACIÓN PARA EL USUARIO")
+            MsgBox("¡ NO HAY REGISTRO DE ESTUDIANTES EN EL CCT, NIVEL, TURNO, GRADO SELECCIONADOS !", vbCritical, "INFORMACIÓN PARA EL USUARIO")
             rt.Close()
             rt = Nothing
             Me.Close()

@@ -511,15 +511,15 @@ Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Only digits, letters, backspace (8) and Enter (13) pass. CharacterCasing.Upper turns lower
+    ''' Only digits, letters, backspace and Enter pass. CharacterCasing.Upper turns lower
     ''' case into capitals.
     ''' </summary>
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Or (Asc(e.KeyChar) = 8) Or (Asc(e.KeyChar) = 13) Then
+        If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Or (Asc(e.KeyChar) = Keys.Back) Or (Asc(e.KeyChar) = Keys.Enter) Then
             e.Handled = False
-        ElseIf (Asc(e.KeyChar) >= 97 And Asc(e.KeyChar) <= 122) Or (Asc(e.KeyChar) = 8) Or (Asc(e.KeyChar) = 13) Then
+        ElseIf (Asc(e.KeyChar) >= 97 And Asc(e.KeyChar) <= 122) Or (Asc(e.KeyChar) = Keys.Back) Or (Asc(e.KeyChar) = Keys.Enter) Then
             e.Handled = False
-        ElseIf (Asc(e.KeyChar) >= 65 And Asc(e.KeyChar) <= 90) Or (Asc(e.KeyChar) = 8) Or (Asc(e.KeyChar) = 13) Then
+        ElseIf (Asc(e.KeyChar) >= 65 And Asc(e.KeyChar) <= 90) Or (Asc(e.KeyChar) = Keys.Back) Or (Asc(e.KeyChar) = Keys.Enter) Then
             e.Handled = False
         Else
             e.Handled = True

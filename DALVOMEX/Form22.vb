@@ -55,7 +55,7 @@ Public Class Form22
         ' b stays False unless at least one removable drive was ready. So v = 0 only reaches this
         ' message.
         If b = False Then
-            MsgBox("¡ CONECTE LA USB O EL DISPOSITIVO EXTERNO PARA INICIAR LA EXPORTACIÓN E INTENTE NUEVAMENTE !", 16, "NO SE RECONOCE NINGÚN DISPOSITIVO EXTERNO")
+            MsgBox("¡ CONECTE LA USB O EL DISPOSITIVO EXTERNO PARA INICIAR LA EXPORTACIÓN E INTENTE NUEVAMENTE !", MsgBoxStyle.Critical, "NO SE RECONOCE NINGÚN DISPOSITIVO EXTERNO")
         Else
             ' The counters are reset before any query, so a count from an earlier export never
             ' carries over.
@@ -205,7 +205,7 @@ Public Class Form22
                     ' The timer is enabled before the modal MsgBox. Its 50 ms ticks keep running
                     ' while the message box waits, which refreshes Form4 behind it.
                     Timer1.Enabled = True
-                    MsgBox("¡ LA BASE DE DATOS DEL SiCRER SE HA EXPORTADO CORRECTAMENTE AL DISPOSITIVO EXTERNO !" & vbCrLf & vbCrLf & "SE EXPORTÓ EN LA CARPETA: " & dir_previo & vbCrLf & vbCrLf & "- AHORA PUEDE DESCONECTAR EL DISPOSITIVO EXTERNO -", 48, "INFORMACIÓN PARA EL USUARIO")
+                    MsgBox("¡ LA BASE DE DATOS DEL SiCRER SE HA EXPORTADO CORRECTAMENTE AL DISPOSITIVO EXTERNO !" & vbCrLf & vbCrLf & "SE EXPORTÓ EN LA CARPETA: " & dir_previo & vbCrLf & vbCrLf & "- AHORA PUEDE DESCONECTAR EL DISPOSITIVO EXTERNO -", MsgBoxStyle.Exclamation, "INFORMACIÓN PARA EL USUARIO")
                     Form26.ShowDialog()
                 Case Else
                     Form25.ShowDialog()

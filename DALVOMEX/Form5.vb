@@ -15,7 +15,7 @@ Public Class Form5
             End If
         Next
         If v = 0 Then
-            MsgBox("¡ CONECTE LA USB O EL DISPOSITIVO EXTERNO PARA INICIAR LA IMPORTACIÓN E INTENTE NUEVAMENTE !", 16, "NO SE RECONOCE NINGÚN DISPOSITIVO EXTERNO")
+            MsgBox("¡ CONECTE LA USB O EL DISPOSITIVO EXTERNO PARA INICIAR LA IMPORTACIÓN E INTENTE NUEVAMENTE !", MsgBoxStyle.Critical, "NO SE RECONOCE NINGÚN DISPOSITIVO EXTERNO")
         Else
             Form9.ShowDialog()
         End If

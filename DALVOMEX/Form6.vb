@@ -740,6 +740,6 @@ siguiente:
 
     Private Sub Form6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is on, so Esc closes the form even when a check box has focus.
-        If Asc(e.KeyChar) = 27 Then Me.Close()
+        If Asc(e.KeyChar) = Keys.Escape Then Me.Close()
     End Sub
 End Class
