@@ -490,7 +490,7 @@ proxi:
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim cad As MsgBoxResult
+        Dim respuesta As MsgBoxResult
         Dim modop As String
         Dim reg As Integer
 
@@ -501,8 +501,8 @@ proxi:
             Case "GRABAR"
                 GoTo salir
             Case Else
-                cad = MsgBox("¡ SE ELIMINARÁ EL ESTUDIANTE SELECCIONADO !" & vbCrLf & "- DESEA CONTINUAR ?", vbYesNo, "INFORMACIÓN PARA EL USUARIO")
-                If cad = vbYes Then
+                respuesta = MsgBox("¡ SE ELIMINARÁ EL ESTUDIANTE SELECCIONADO !" & vbCrLf & "- DESEA CONTINUAR ?", vbYesNo, "INFORMACIÓN PARA EL USUARIO")
+                If respuesta = vbYes Then
                     ' Deletes by the list number of the student picked in the grid (ComboBox2),
                     ' within this school, shift, grade and group, then leaves edit mode as a
                     ' click on the form does. The shown refresh burst updates the grid afterwards.

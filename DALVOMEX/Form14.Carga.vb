@@ -164,7 +164,7 @@ Partial Public Class Form14
         Pinta_Incisos_Guia()
 
     End Sub
-    Private Sub PictureBox22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imag1.Click
+    Private Sub imag1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imag1.Click
 
     End Sub
 

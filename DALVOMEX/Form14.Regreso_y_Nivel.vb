@@ -23,7 +23,7 @@ Partial Public Class Form14
 
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox12.Click
+    Private Sub PictureBox12_Click(sender As Object, e As EventArgs) Handles PictureBox12.Click
 
     End Sub
 

@@ -45,7 +45,7 @@ Public Class Form15
     ''' Runs once per form instance. It shows the level and grade, scales the form to the screen,
     ''' and fills the group list; selecting the first group then loads the grid.
     ''' </summary>
-    Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form15_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Starts with dragging off, so moving over a panel does not move the form before a button
         ' is pressed on it.
         valor_move = False
@@ -1150,7 +1150,7 @@ Public Class Form15
         Next
         Return (sb.ToString().Normalize(System.Text.NormalizationForm.FormC))
     End Function
-    Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
     End Sub
     ''' <summary>
     ''' Passes the chosen student to Form14 through the shared values: datos(3) is the group,

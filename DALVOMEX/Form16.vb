@@ -115,7 +115,7 @@ Public Class Form16
         ' Graficas rows written there.
         Genera_Graficas()
 
-        Dim appField As New ConnectionInfo
+        Dim myConnectionInfo As New ConnectionInfo
         Dim crTable As Table
         Dim logonInfo As TableLogOnInfo
         Dim thisTableLogOnInfos As New TableLogOnInfos
@@ -160,7 +160,7 @@ Public Class Form16
         ' combination uses res_est_f plus the phase.
         If datos(8) = "6" And datos(5) = "3" Then
             cryRpt.Load(ubicreporte & "res_est_f" & datos(8) & "a.rpt")
-            With appField
+            With myConnectionInfo
                 .ServerName = ruta & "bd24.25.1.mdb"
                 .UserID = "Admin"
                 .Password = "DB_PASSWORD_PLACEHOLDER"
@@ -170,7 +170,7 @@ Public Class Form16
             tablas = cryRpt.Database.Tables
             For Each crTable In tablas
                 logonInfo = crTable.LogOnInfo
-                logonInfo.ConnectionInfo = appField
+                logonInfo.ConnectionInfo = myConnectionInfo
                 crTable.ApplyLogOnInfo(logonInfo)
             Next
             '-------------------------------------------
@@ -183,7 +183,7 @@ Public Class Form16
         Else
             cryRpt.Load(ubicreporte & "res_est_f" & datos(8) & ".rpt")
 
-            With appField
+            With myConnectionInfo
                 .ServerName = ruta & "bd24.25.1.mdb"
                 .UserID = "Admin"
                 .Password = "DB_PASSWORD_PLACEHOLDER"
@@ -193,7 +193,7 @@ Public Class Form16
             tablas = cryRpt.Database.Tables
             For Each crTable In tablas
                 logonInfo = crTable.LogOnInfo
-                logonInfo.ConnectionInfo = appField
+                logonInfo.ConnectionInfo = myConnectionInfo
                 crTable.ApplyLogOnInfo(logonInfo)
             Next
             '-------------------------------------------
@@ -207,7 +207,7 @@ Public Class Form16
 
         '-------ESCUELA ENS--------'
         cryRpt.Load(ubicreporte & "res_esc_ens.rpt")
-        With appField
+        With myConnectionInfo
             .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
@@ -217,7 +217,7 @@ Public Class Form16
         tablesn = cryRpt.Database.Tables
         For Each crTable In tablesn
             logonInfo = crTable.LogOnInfo
-            logonInfo.ConnectionInfo = appField
+            logonInfo.ConnectionInfo = myConnectionInfo
             crTable.ApplyLogOnInfo(logonInfo)
         Next
         '-------------------------------------------
@@ -229,7 +229,7 @@ Public Class Form16
 
         '-------ESCUELA HYC--------'
         cryRpt.Load(ubicreporte & "res_esc_hyc.rpt")
-        With appField
+        With myConnectionInfo
             .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
@@ -239,7 +239,7 @@ Public Class Form16
         tablesh = cryRpt.Database.Tables
         For Each crTable In tablesh
             logonInfo = crTable.LogOnInfo
-            logonInfo.ConnectionInfo = appField
+            logonInfo.ConnectionInfo = myConnectionInfo
             crTable.ApplyLogOnInfo(logonInfo)
         Next
         '-------------------------------------------
@@ -251,7 +251,7 @@ Public Class Form16
 
         '-------ESCUELA LENGUAJE--------'
         cryRpt.Load(ubicreporte & "res_esc_len.rpt")
-        With appField
+        With myConnectionInfo
             .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
@@ -261,7 +261,7 @@ Public Class Form16
         tablesl = cryRpt.Database.Tables
         For Each crTable In tablesl
             logonInfo = crTable.LogOnInfo
-            logonInfo.ConnectionInfo = appField
+            logonInfo.ConnectionInfo = myConnectionInfo
             crTable.ApplyLogOnInfo(logonInfo)
         Next
         '-------------------------------------------
@@ -273,7 +273,7 @@ Public Class Form16
 
         '-------ESCUELA SPC--------'
         cryRpt.Load(ubicreporte & "res_esc_spc.rpt")
-        With appField
+        With myConnectionInfo
             .ServerName = ruta & "bd24.25.1.mdb"
             .UserID = "Admin"
             .Password = "DB_PASSWORD_PLACEHOLDER"
@@ -283,7 +283,7 @@ Public Class Form16
         tablesp = cryRpt.Database.Tables
         For Each crTable In tablesp
             logonInfo = crTable.LogOnInfo
-            logonInfo.ConnectionInfo = appField
+            logonInfo.ConnectionInfo = myConnectionInfo
             crTable.ApplyLogOnInfo(logonInfo)
         Next
         '-------------------------------------------
@@ -327,14 +327,14 @@ Public Class Form16
 
     End Sub
 
-    Public Function CONTEO(ByVal Val As String, ByVal grp As String, ByVal clave As String) As Integer
+    Public Function CONTEO(ByVal valor As String, ByVal grp As String, ByVal clave As String) As Integer
 
         ' clave is put into the SQL as a column name without quotes. Dashes become underscores to
         ' match the column naming.
         clave = Replace(clave, "-", "_")
         rz = Nothing
         rz = New ADODB.Recordset
-        rz.Open("Select count(*) as cnt from Alumnos where cct = '" & Comillas(datos(0)) & "' and turno = '" & Comillas(datos(6)) & "' and Nivel = '" & Comillas(datos(7)) & "' and grado = '" & Comillas(datos(5)) & "' and Grupo = '" & Comillas(grp) & "' and " & clave & " = '" & Comillas(Val) & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rz.Open("Select count(*) as cnt from Alumnos where cct = '" & Comillas(datos(0)) & "' and turno = '" & Comillas(datos(6)) & "' and Nivel = '" & Comillas(datos(7)) & "' and grado = '" & Comillas(datos(5)) & "' and Grupo = '" & Comillas(grp) & "' and " & clave & " = '" & Comillas(valor) & "'", db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rz.MoveFirst()
         CONTEO = rz.Fields("cnt").Value
         rz.Close()

@@ -65,12 +65,12 @@ Public Class Form17
         'PONERLE UN TAMAÑO ACORDE AL DE SU PADRE
         Dim w As Integer = Screen.PrimaryScreen.Bounds.Width
         Dim h As Integer = Screen.PrimaryScreen.Bounds.Height
-        Dim rs As New clsResizeForm
-        rs.ResizeForm(Me, Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
+        Dim redimensionador As New clsResizeForm
+        redimensionador.ResizeForm(Me, Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
         ' On screens 600 pixels high or less, the form is resized again to a fixed 1152 by 800
         ' basis, which replaces the first resize.
         If h <= 600 Then
-            rs.ResizeForm(Me, 1152, 800)
+            redimensionador.ResizeForm(Me, 1152, 800)
         End If
 
         Label2.Text = datos(5)

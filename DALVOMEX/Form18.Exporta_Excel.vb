@@ -14,7 +14,7 @@ Partial Public Class Form18
         Dim objappExcel As Microsoft.Office.Interop.Excel._Application
         Dim i As Integer
 
-        Dim objlibrolibro As Microsoft.Office.Interop.Excel._Workbook
+        Dim objlibro As Microsoft.Office.Interop.Excel._Workbook
         Dim objhoja As Microsoft.Office.Interop.Excel._Worksheet
 
         ' The class registered under the ProgId Excel.Application is created and stored as an
@@ -25,19 +25,19 @@ Partial Public Class Form18
         ' and is never shown here.
         objappExcel = CreateObject("Excel.Application")
 
-        objlibrolibro = objappExcel.Workbooks.Add
+        objlibro = objappExcel.Workbooks.Add
 
         ' Looking the sheet up by the name "Hoja1" requires the new workbook's first sheet to have
         ' that name. If the default sheet name differs, this call throws before anything is
         ' written.
-        objhoja = objlibrolibro.Sheets("Hoja1")
+        objhoja = objlibro.Sheets("Hoja1")
         ' The sheet name embeds Grado, so Grado "3" gives "RESULTADOS 3°".
         objhoja.Name = "RESULTADOS " & Grado & "°"
 
         ' In a freshly added workbook the active sheet is the first one, so this normally points
         ' at the sheet just renamed. Every write below goes to whichever sheet is active at this
         ' point.
-        objhoja = objlibrolibro.ActiveSheet
+        objhoja = objlibro.ActiveSheet
 
         ' With alerts turned off, the SaveAs at the end replaces an existing file of the same name
         ' without a prompt.
@@ -1336,15 +1336,15 @@ Partial Public Class Form18
         ' example, datos(0) "ABC", shift VESPERTINO (2), Grado "3" and nvle "pri" give
         ' resultadosABC.2_3°_pri.xls. The same inputs always build the same name, so a repeat
         ' export targets the earlier file.
-        objlibrolibro.SaveAs(ruta & "resultados" & datos(0) & "." & regresa_turno & "_" & Grado & "°_" & nvle & ".xls")
+        objlibro.SaveAs(ruta & "resultados" & datos(0) & "." & regresa_turno & "_" & Grado & "°_" & nvle & ".xls")
 
-        objlibrolibro.Save()
-        objlibrolibro.Close()
+        objlibro.Save()
+        objlibro.Close()
 
         ' The hidden Excel is quit, so no Excel process stays running after the export.
         objappExcel.Quit()
         objappExcel = Nothing
-        objlibrolibro = Nothing
+        objlibro = Nothing
 
     End Sub
 

@@ -51,7 +51,7 @@ Module Module1
     Public rz As ADODB.Recordset
     Public rm As ADODB.Recordset
     ''' <summary>
-    ''' Jet uses this folder as the dBASE data source, and each .dbf file in it is a table.
+    ''' The data folder: bd24.25.1.mdb, its backups and the results. The start sets it from CarpetaDatos.
     ''' </summary>
     Public ruta As String = "C:\SiCRER.24_25.SEPT\"
     Public datos(8) As String
