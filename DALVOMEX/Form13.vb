@@ -27,7 +27,6 @@ Public Class Form13
     Private Sub Form13_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim f As Integer
         Dim longru As Integer
-        Dim Cad As String
 
         Button3.Enabled = False
         valor_move = False
@@ -72,8 +71,7 @@ Public Class Form13
 
         ' When datos(8) is 6, the gender choices are MUJER/HOMBRE; otherwise they are NIÑA/NIÑO.
         ' The same datos(8) is stored in FASE.
-        Cad = datos(8)
-        If Cad = 6 Then
+        If datos(8) = 6 Then
             ComboBox3.Items.Add("MUJER")
             ComboBox3.Items.Add("HOMBRE")
             ComboBox3.Text = "MUJER"
@@ -91,7 +89,7 @@ Public Class Form13
         ' The suggested list number is the highest NLISTA in the group plus one. The query sorts
         ' ascending, so the last row holds the highest. Example: lists 1, 2 and 5 give 6. An empty
         ' group gives 1.
-        rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? order by NLISTA asc", CStr(datos(0)), CStr(datos(6)), CStr(datos(7)), CStr(datos(5)), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? order by NLISTA asc", datos(0), datos(6), datos(7), datos(5), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         longru = rt.RecordCount
         If longru = 0 Then
             ComboBox2.Text = "1"
@@ -127,9 +125,9 @@ Public Class Form13
         ' OLE DB binds "?" markers by position, not by name. The four values must stay in the same
         ' order as the markers in the WHERE clause.
         da = New OleDbDataAdapter(sqlsentencia, cnn)
-        da.SelectCommand.Parameters.AddWithValue("cct", CStr(datos(0)))
-        da.SelectCommand.Parameters.AddWithValue("turno", CStr(datos(6)))
-        da.SelectCommand.Parameters.AddWithValue("grado", CStr(datos(5)))
+        da.SelectCommand.Parameters.AddWithValue("cct", datos(0))
+        da.SelectCommand.Parameters.AddWithValue("turno", datos(6))
+        da.SelectCommand.Parameters.AddWithValue("grado", datos(5))
         da.SelectCommand.Parameters.AddWithValue("grupo", ComboBox1.Text)
         da.Fill(ds)
         DataGridView1.DataSource = (ds.Tables(0))
@@ -162,7 +160,7 @@ Public Class Form13
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim cad, modop, ni, gra As String
+        Dim cad, modop, gra As String
         Dim reg, longru, numlista, f As Integer
 
 
@@ -188,7 +186,7 @@ Public Class Form13
                 rs = New ADODB.Recordset
                 ' Refuses a list number that is already used in this school, shift, level, grade
                 ' and group.
-                rs.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(7)), CStr(datos(5)), ComboBox1.Text, CDbl(ComboBox2.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                rs.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? and NLISTA = ?", datos(0), datos(6), datos(7), datos(5), ComboBox1.Text, CDbl(ComboBox2.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 longru = rs.RecordCount
                 If longru = 0 Then
                 Else
@@ -225,8 +223,7 @@ Public Class Form13
                     ' New students get "X" in the assessment fields for their level and grade. Any
                     ' level or grade not listed here, such as SECUNDARIA grade 4, gets none of
                     ' these fields.
-                    ni = datos(7)
-                    Select Case ni
+                    Select Case datos(7)
                         Case "PREESCOLAR"
                             rs.Fields("EIA1_C1_A1").Value = "X"
                             rs.Fields("EIA1_C1_A2").Value = "X"
@@ -376,7 +373,7 @@ Public Class Form13
                 ' The row is found by the NLISTA of the student picked in the grid, which ComboBox2
                 ' alone holds during editing (a grid refresh may move the grid's current row), so
                 ' NLISTA is written back unchanged.
-                rs.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, CDbl(ComboBox2.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                rs.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", datos(0), datos(6), datos(5), ComboBox1.Text, CDbl(ComboBox2.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 longru = rs.RecordCount
                 If longru = 0 Then
                 Else
@@ -440,7 +437,7 @@ Public Class Form13
                 ' the count-based value the change handler just set.
                 rt = Nothing
                 rt = New ADODB.Recordset
-                rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? order by NLISTA asc", CStr(datos(0)), CStr(datos(6)), CStr(datos(7)), CStr(datos(5)), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? order by NLISTA asc", datos(0), datos(6), datos(7), datos(5), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 longru = rt.RecordCount
                 If longru = 0 Then
                     ComboBox2.Text = "1"
@@ -491,13 +488,10 @@ proxi:
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim respuesta As MsgBoxResult
-        Dim modop As String
         Dim reg As Integer
 
-        modop = Button1.Text
-
         ' Deleting is only possible in edit mode. In insert mode no grid row has been chosen.
-        Select Case modop
+        Select Case Button1.Text
             Case "GRABAR"
                 GoTo salir
             Case Else
@@ -506,7 +500,7 @@ proxi:
                     ' Deletes by the list number of the student picked in the grid (ComboBox2),
                     ' within this school, shift, grade and group, then leaves edit mode as a
                     ' click on the form does. The shown refresh burst updates the grid afterwards.
-                    ComandoAlumnos("Delete * From Alumnos Where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, CDbl(ComboBox2.Text)).Execute()
+                    ComandoAlumnos("Delete * From Alumnos Where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", datos(0), datos(6), datos(5), ComboBox1.Text, CDbl(ComboBox2.Text)).Execute()
                     Button1.Text = "GRABAR"
                     Button3.Enabled = False
                     Form13_Click(sender, e)
@@ -530,7 +524,7 @@ salir:
         rt = New ADODB.Recordset
         ' Before closing, turns Button3 on Form23 on only if this school, shift, level and grade
         ' has at least one student.
-        rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(7)), CStr(datos(5))), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ?", datos(0), datos(6), datos(7), datos(5)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         longru = rt.RecordCount
         If longru = 0 Then
             Form23.Button3.Enabled = False
@@ -579,7 +573,7 @@ salir:
 
             rt = Nothing
             rt = New ADODB.Recordset
-            rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? order by NLISTA asc", CStr(datos(0)), CStr(datos(6)), CStr(datos(7)), CStr(datos(5)), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            rt.Open(ComandoAlumnos("Select * From Alumnos Where cct = ? and turno = ? and NIVEL = ? And grado = ? and grupo = ? order by NLISTA asc", datos(0), datos(6), datos(7), datos(5), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             longru = rt.RecordCount
             If longru = 0 Then
                 ComboBox2.Text = "1"
@@ -741,7 +735,7 @@ salir:
 
         rt = Nothing
         rt = New ADODB.Recordset
-        rt.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rt.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ?", datos(0), datos(6), datos(5), ComboBox1.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         longru = rt.RecordCount
         If longru = 0 Then
             ComboBox2.Text = 1
@@ -882,7 +876,7 @@ fsu:
         rs = Nothing
         rs = New ADODB.Recordset
         ' Loads the student from the current grid row's NLISTA within the group in ComboBox1.
-        rs.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", CStr(datos(0)), CStr(datos(6)), CStr(datos(5)), ComboBox1.Text, DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rs.Open(ComandoAlumnos("Select * From Alumnos where cct = ? and turno = ? and Grado = ? and grupo = ? and NLISTA = ?", datos(0), datos(6), datos(5), ComboBox1.Text, DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         longru = rs.RecordCount
         If longru = 0 Then
         Else

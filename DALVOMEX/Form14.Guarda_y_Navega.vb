@@ -13,14 +13,12 @@ Partial Public Class Form14
         PictureBox20.Visible = True
         PictureBox21.Visible = False
         Dim cg As Integer = 0
-        Dim rd, i, rdr As Integer
-        Dim tm As String
+        Dim rd, i As Integer
 
         ' Saving is blocked while any item still holds "X", the marker for an item with no rating
         ' yet. Ratings are stored as the strings "0" to "3", so an unrated item has to be given 0
         ' explicitly.
-        rdr = UBound(reactivo, 1)
-        For i = 0 To rdr
+        For i = 0 To UBound(reactivo, 1)
             If reactivo(i) = "X" Then
                 MsgBox("¡ EXISTE UNA O MÁS CONSIGNAS SIN VALORACIÓN !" & vbCrLf & _
                        "PARA CONTINUAR CAPTURE LA VALORACIÓN CORRESPONDIENTE." & vbCrLf & _
@@ -41,8 +39,7 @@ Partial Public Class Form14
         ' Each level/grade branch maps reactivo(i) to a column in the order of the Reactivos rows
         ' for that level and grade, sorted by REACTIVO. Genera_Reactivo shows item i from that
         ' same order. Adding or reordering an item means changing both the table and this mapping.
-        tm = datos(7)
-        Select Case tm
+        Select Case datos(7)
             Case "PREESCOLAR"
                 rs.Fields("EIA1_C1_A1").Value = reactivo(0)
                 rs.Fields("EIA1_C1_A2").Value = reactivo(1)

@@ -197,11 +197,9 @@ Partial Public Class Form14
                         res = Val(reactivoF(0)) + Val(reactivoF(1)) + Val(reactivoF(2)) + Val(reactivoF(15)) + Val(reactivoF(16)) + Val(reactivoF(17)) + Val(reactivoF(18))
                 End Select
             Case "6"
-                Dim Rango As String
-                Rango = datos(5)
                 ' For this layout the grouping depends on datos(5): values "1" and "2" share one
                 ' item layout, and every other value uses the second.
-                Select Case Rango
+                Select Case datos(5)
                     Case "1", "2"
                         Select Case campofor
                             Case "LEN"

@@ -39,7 +39,6 @@ Public Class Form17
     End Sub
 
     Private Sub Form17_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim grupounico As Boolean = True
 
         Label3.BackColor = Color.CadetBlue
         Label3.ForeColor = Color.Black
@@ -101,11 +100,10 @@ Public Class Form17
         End If
         rt.Close()
         rt = Nothing
-        ' With a single group the ESCUELA option is hidden. Since grupounico is always True, the
-        ' ElseIf branch runs exactly when unico is True.
+        ' With a single group the ESCUELA option is hidden.
         If unico = False Then
             Label4.Visible = True
-        ElseIf unico = grupounico Then
+        ElseIf unico = True Then
             Label4.Visible = False
         End If
 

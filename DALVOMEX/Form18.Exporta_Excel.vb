@@ -1300,13 +1300,9 @@ Partial Public Class Form18
         dbt.Close()
         dbt = Nothing
 
-        Dim letraN As String
-
         ' datos(8) selects the level tag for the file name: "2" gives pre, "3" to "5" give pri,
         ' and "6" gives sec. Any other value leaves nvle unchanged.
-        letraN = datos(8)
-
-        Select Case letraN
+        Select Case datos(8)
 
             Case "2"
 

@@ -48,12 +48,10 @@ Public Class Form2
 
         ComboBox1.Items.Add("DISCONTINUO")
         ban = False
-        Dim i As Integer
         Dim u As Integer
-        i = Screen.PrimaryScreen.Bounds.Height
         ' Screens 600 px tall or less get a second resize to a fixed 1360x768 basis instead of the
         ' real screen size.
-        If i <= 600 Then
+        If Screen.PrimaryScreen.Bounds.Height <= 600 Then
             resize.ResizeForm(Me, 1360, 768)
         End If
         rt = New ADODB.Recordset

@@ -249,11 +249,11 @@ Public Class Form22
         Dim co As Integer = 0
         ' Para cada carpeta en el directorio indicado.
         For Each r In System.IO.Directory.EnumerateDirectories(dispositivo)
-            If InStr(r.ToString, "SiCRER_PC") >= 1 Then
+            If InStr(r, "SiCRER_PC") >= 1 Then
                 ReDim Preserve nums(co)
                 ' Mid from just after "SiCRER_PC" takes the folder's number, which Val reads up
                 ' to the first character that is not a digit.
-                nums(co) = Val(Mid(r.ToString, InStrRev(r.ToString, "SiCRER_PC") + 9))
+                nums(co) = Val(Mid(r, InStrRev(r, "SiCRER_PC") + 9))
                 co = co + 1
             End If
         Next

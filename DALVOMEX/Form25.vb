@@ -222,7 +222,6 @@ Public Class Form25
     ''' </summary>
     Function verificar_numeral(ByVal dispositivo As String) As String
         Dim pvx As Integer
-        Dim e As String
         Dim folder As String
         Dim numerales() As Integer
 
@@ -230,12 +229,11 @@ Public Class Form25
         'obtener todas las carpetas
         For Each folder In System.IO.Directory.EnumerateDirectories(dispositivo)
             'buscar en esas carpetas
-            e = folder
             ' InStr searches the whole path, so any directory whose path contains "SiCRER_PC"
             ' counts.
-            If InStr(e.ToString, "SiCRER_PC") >= 1 Then
+            If InStr(folder, "SiCRER_PC") >= 1 Then
                 ReDim Preserve numerales(pvx)
-                numerales(pvx) = Val(Mid(e.ToString, InStrRev(e.ToString, "SiCRER_PC") + 9))
+                numerales(pvx) = Val(Mid(folder, InStrRev(folder, "SiCRER_PC") + 9))
                 pvx = pvx + 1
             End If
         Next

@@ -25,7 +25,6 @@ Public Class Form9
         Return Replace(valor, "'", "''")
     End Function
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim entra As Boolean = True
         singrado = False
         Erase separa
         x = 0
@@ -38,12 +37,12 @@ Public Class Form9
         For Each dir As String In IO.Directory.EnumerateDirectories(r_dispositivo)
             ' Only top-level folders of the drive are searched, and the name may appear anywhere
             ' in the full path.
-            If InStr(dir.ToString, "SiCRER_PC") >= 1 Then
+            If InStr(dir, "SiCRER_PC") >= 1 Then
                 dbx = Nothing
                 dbx = New ADODB.Connection
                 ' A matching folder without bd24.25.1.mdb, or with another password, raises an
                 ' exception that this method does not catch, which stops the whole import.
-                dbx.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir.ToString & _
+                dbx.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dir & _
                              "\bd24.25.1.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
                 rt = Nothing
                 rt = New ADODB.Recordset
@@ -53,7 +52,7 @@ Public Class Form9
                              ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rt.RecordCount <> 0 Then
                     ReDim Preserve carpetasimportacion(x)
-                    carpetasimportacion(x) = dir.ToString
+                    carpetasimportacion(x) = dir
                     x = x + 1
                 End If
                 rt.Close()
@@ -152,7 +151,7 @@ Public Class Form9
             ' The refresh of the main screen runs from the timer only when the current grade has
             ' rows once the data is imported.
             Timer1.Enabled = True
-        ElseIf singrado = entra Then
+        ElseIf singrado = True Then
 
         End If
         Cursor = Cursors.Default
